@@ -1,0 +1,223 @@
+Public Class MenuForm
+    ''' <summary>
+    ''' Zoom percentage shown in Label4, starting at the designer's "100%". It moves in steps of 20
+    ''' and stays between -60 and 280, e.g. 100 to 120 to 140.
+    ''' </summary>
+    Dim i As Integer = 100
+    Private Sub MenuForm_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+        ' The menu closes as soon as it loses focus.
+        Me.Hide()
+        WaveMainForm.MenuBtn.BackColor = WindowColor
+    End Sub
+
+    ''' <summary>
+    ''' This handler is wired to KeyDown despite its name, so it runs on every key press alongside
+    ''' TextBox3_KeyDown.
+    ''' </summary>
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.KeyDown
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", TextBox3.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Both SelectedValueChanged and SelectedIndexChanged repeat this work, so one selection writes
+    ''' the registry twice.
+    ''' </summary>
+    Private Sub ComboBox1_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedValueChanged
+        ' The items are plain engine names, so the Replace leaves them unchanged; the value is
+        ' then read back to pick the query prefix, and any other name leaves SearchEngine as it
+        ' was.
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "SearchEngine", ComboBox1.SelectedItem.ToString.Replace("Search engine: ", ""))
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "Google" Then
+            SearchEngine = "https://www.google.com/#q="
+        End If
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "Bing" Then
+            SearchEngine = "http://www.bing.com/search?q="
+        End If
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "Yahoo" Then
+            SearchEngine = "https://search.yahoo.com/search;_ylt=ArWPn9Y_bxdCBgPkVJNNkSibvZx4?p="
+        End If
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "AOL" Then
+            SearchEngine = "http://search.aol.com/aol/search?enabled_terms=&s_it=comsearch&q="
+        End If
+    End Sub
+
+    Private Sub Label2_Click(sender As Object, e As EventArgs) Handles Label2.Click
+        If OpenFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Tab.Open(OpenFile.FileName, False, True)
+        End If
+    End Sub
+
+    Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
+        ' A cancelled save, a missing browser or a failed write are all skipped silently.
+        On Error Resume Next
+        If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, Tab.SelectedBrowser.HTML, False)
+        End If
+    End Sub
+
+    Private Sub TextBox3_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox3.KeyDown
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", TextBox3.Text)
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "SearchEngine", ComboBox1.SelectedItem.ToString.Replace("Search engine: ", ""))
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "Google" Then
+            SearchEngine = "https://www.google.com/#q="
+        End If
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "Bing" Then
+            SearchEngine = "http://www.bing.com/search?q="
+        End If
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "Yahoo" Then
+            SearchEngine = "https://search.yahoo.com/search;_ylt=ArWPn9Y_bxdCBgPkVJNNkSibvZx4?p="
+        End If
+        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("SearchEngine") = "AOL" Then
+            SearchEngine = "http://search.aol.com/aol/search?enabled_terms=&s_it=comsearch&q="
+        End If
+    End Sub
+
+    Private Sub LinksList_DoubleClick(sender As Object, e As EventArgs) Handles LinksList.DoubleClick
+        If LinksList.SelectedItem Is Nothing Then Exit Sub
+        Dim url As String = LinksList.SelectedItem.ToString
+        WaveMainForm.URL.Text = url
+        WaveMainForm.URL.Focus()
+        ' SendKeys types into whichever control has focus, so the URL box must be focused first so
+        ' that Enter runs the main form's own navigation.
+        SendKeys.Send("{Enter}")
+
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles DeleteLink.Click
+        LinksList.Items.Remove(LinksList.SelectedItem)
+        ' The StreamWriter overwrites, so the favourites file is rewritten as the whole remaining
+        ' list, one link per line in list order.
+        Dim fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
+            Dim i As Integer
+
+            For i = 0 To LinksList.Items.Count - 1
+                fileWriter.WriteLine(LinksList.Items(i))
+            Next
+            fileWriter.Close()
+    End Sub
+
+    Protected Overrides ReadOnly Property CreateParams() As CreateParams
+        Get
+            ' CS_DROPSHADOW gives the borderless window a shadow.
+            Const CS_DropSHADOW As Integer = &H20000
+            Dim ob As CreateParams = MyBase.CreateParams
+            ob.ClassStyle = ob.ClassStyle Or CS_DropSHADOW
+            Return ob
+        End Get
+    End Property
+
+    Private Sub ZoomIn_Click(sender As Object, e As EventArgs) Handles ZoomIn.Click
+        If i < 280 Then
+            i = i + 20
+            Label4.Text = i & "%"
+            Tab.SelectedBrowser.ZoomIn()
+        End If
+    End Sub
+
+    Private Sub ZoomOut_Click(sender As Object, e As EventArgs) Handles ZoomOut.Click
+        If i > -60 Then
+            i = i - 20
+            Label4.Text = i & "%"
+            Tab.SelectedBrowser.ZoomOut()
+        End If
+    End Sub
+
+    Private Sub Label8_Click_1(sender As Object, e As EventArgs) Handles Label8.Click
+        On Error Resume Next
+        Tab.SelectedBrowser.GoForward()
+    End Sub
+
+    Private Sub AddTab_Click(sender As Object, e As EventArgs) Handles AddTab.Click
+        ' History is reset to the single entry "about:blank" before the autocomplete list is
+        ' cleared.
+        My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt", "about:blank", False)
+        WaveMainForm.URL.AutoCompleteCustomSource.Clear()
+        ' Flag 1 asks the Windows Internet Options applet to clear browsing history.
+        System.Diagnostics.Process.Start("rundll32.exe", "InetCpl.cpl,ClearMyTracksByProcess 1")
+    End Sub
+
+    ''' <summary>
+    ''' Assigning an equal colour does not raise BackColorChanged again, so after one pass all four
+    ''' labels hold MenuColor and the handler stops re-entering itself.
+    ''' </summary>
+    Private Sub NonButtonLabel_BackColorChanged(sender As Object, e As EventArgs) Handles Label4.BackColorChanged, Label5.BackColorChanged, Label6.BackColorChanged, Label7.BackColorChanged
+        Label7.BackColor = MenuColor
+        Label6.BackColor = MenuColor
+        Label5.BackColor = MenuColor
+        Label4.BackColor = MenuColor
+    End Sub
+
+    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
+        Splash.Show()
+        Splash.BringToFront()
+        Splash.Label3.Show()
+        Splash.Label1.Show()
+    End Sub
+
+    Private Sub LinksList_KeyDown(sender As Object, e As KeyEventArgs) Handles LinksList.KeyDown
+        If e.KeyCode = Keys.Delete Then
+            Try
+                LinksList.Items.Remove(LinksList.SelectedItem)
+                Dim fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
+                Dim i As Integer
+
+                For i = 0 To LinksList.Items.Count - 1
+                    fileWriter.WriteLine(LinksList.Items(i))
+                Next
+                fileWriter.Close()
+            Catch ex As Exception
+
+            End Try
+        End If
+    End Sub
+
+    Private Sub MenuForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        WaveMainForm.MenuBtn.BackColor = MenuColor
+    End Sub
+
+    Private Sub MenuPanel_Paint(sender As Object, e As PaintEventArgs) Handles MenuPanel.Paint
+
+    End Sub
+
+    Private Sub Label9_Click(sender As Object, e As EventArgs) Handles Label9.Click
+        CustomDeleteHistory.CheckedListbox1.Items.Clear()
+        For Each entry As String In WaveMainForm.URL.AutoCompleteCustomSource
+            ' Inserting at index 0 reverses the order, so the most recently added URLs are listed
+            ' first.
+            CustomDeleteHistory.CheckedListbox1.Items.Insert(0, entry)
+        Next
+        For Each cc As Panel In CustomDeleteHistory.Controls.OfType(Of Panel)()
+            For Each bb As Label In cc.Controls.OfType(Of Label)()
+                AddHandler bb.MouseEnter, AddressOf LabelEnterColor
+                AddHandler bb.MouseLeave, AddressOf LabelLeaveColor
+                bb.ForeColor = TextColor
+            Next
+            cc.BackColor = WindowColor
+        Next
+        CustomDeleteHistory.BackColor = WindowColor
+        CustomDeleteHistory.CheckedListbox1.BackColor = WindowColor
+        CustomDeleteHistory.CheckedListbox1.ForeColor = TextColor
+        CustomDeleteHistory.Show()
+        CustomDeleteHistory.Activate()
+    End Sub
+
+    Private Sub MenuForm_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        ' This keeps the menu button's highlight in step with whether the menu is showing.
+        If Me.Visible = True Then
+            WaveMainForm.MenuBtn.BackColor = MenuColor
+        Else
+            WaveMainForm.MenuBtn.BackColor = WindowColor
+        End If
+    End Sub
+
+    Private Sub Label10_Click(sender As Object, e As EventArgs) Handles Label10.Click
+        Try
+            System.Diagnostics.Process.Start(Environment.CurrentDirectory & "\installer.exe")
+        Catch ex As Exception
+            MsgBox("Couldn't set as default" & ex.ToString)
+        End Try
+    End Sub
+End Class
