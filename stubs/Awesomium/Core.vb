@@ -132,6 +132,7 @@ Namespace Core
         Friend Sub Save(body As Stream, ui As SynchronizationContext)
             Dim received As Long, done As Boolean
             Try
+                Directory.CreateDirectory(Path.GetDirectoryName(SavePath.Replace("\", "/")))
                 Using file As New FileStream(SavePath, FileMode.Create)
                     Dim buffer(65535) As Byte
                     Dim count = body.Read(buffer, 0, buffer.Length)

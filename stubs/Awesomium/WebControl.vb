@@ -66,7 +66,7 @@ Namespace Windows.Forms
 
         Public Sub LoadHTML(html As String)
             Supersede(Nothing, Nothing)
-            Show(html)
+            Display(html)
         End Sub
 
         Public Sub GoBack()
@@ -136,7 +136,7 @@ Namespace Windows.Forms
         Public Sub PrintToFile(folder As String, config As PrintConfig)
             Directory.CreateDirectory(folder)
             Dim file = Path.Combine(folder, "page " & Date.Now.ToString("yyyyMMdd HHmmss") & ".pdf")
-            Dim text = Regex.Replace(Regex.Replace(HTML, "<(script|style)\b.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase), "<[^>]*>", "")
+            Dim text = Regex.Replace(Regex.Replace(HTML, "<(script|style|title)\b.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase), "<[^>]*>", "")
             WritePdf(file, WebUtility.HtmlDecode(text).Replace(vbCr, "").Split(ChrW(10)))
             UI.Post(Sub(s) RaiseEvent PrintComplete(Me, New PrintCompleteEventArgs With {.Files = {file}}), Nothing)
         End Sub
@@ -176,7 +176,7 @@ Namespace Windows.Forms
                     outcome = Sub()
                                   If answer.Unauthorized Then RaiseEvent LoginRequest(Me, New LoginRequestEventArgs)
                                   If record Then Remember(url)
-                                  Show(text)
+                                  Display(text)
                                   RaiseEvent LoadingFrameComplete(Me, New FrameEventArgs With {.IsMainFrame = True, .Url = url})
                               End Sub
                 Else
@@ -204,7 +204,7 @@ Namespace Windows.Forms
             HistoryIndex += 1
         End Sub
 
-        Private Sub Show(document As String)
+        Private Sub Display(document As String)
             _HTML = document
             View.Text = Regex.Replace(document, "\r?\n", vbCrLf)
             Dim named = Regex.Match(document, "<title[^>]*>(.*?)</title>", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
