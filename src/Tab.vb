@@ -136,7 +136,7 @@ Module Tab
                 Dim ErrorCode As String = System.Net.WebUtility.HtmlEncode(e.ErrorCode.ToString)
                 ErrorMessage = ErrorMessage.Replace("PlaceUrlHere", URL)
                 ErrorMessage = ErrorMessage.Replace("PlaceErrorHere", ErrorCode)
-                SelectedBrowser.LoadHTML(ErrorMessage)
+                sender.LoadHTML(ErrorMessage)
             End If
         End If
     End Sub
