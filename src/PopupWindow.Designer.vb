@@ -139,6 +139,7 @@ Partial Class PopupWindow
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MinimumSize = New System.Drawing.Size(155, 40)
         Me.Name = "PopupWindow"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Popup Window"
         Me.RightBorder.ResumeLayout(False)
         Me.Titlebar.ResumeLayout(False)
