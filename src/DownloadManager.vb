@@ -148,11 +148,11 @@ Public Class DownloadManager
             If e.KeyCode = Keys.Delete Then
                 Try
                     My.Computer.FileSystem.DeleteFile(CType(ListBox2.SelectedItem, String), FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
-                    WaveMainForm.DownloadsBtn_Click(WaveMainForm.DownloadsBtn, Nothing)
                     Dim a As Integer
                     a = ListBox1.SelectedIndex
                     ListBox1.Items.RemoveAt(a)
                     ListBox2.Items.RemoveAt(a)
+                    WaveMainForm.DownloadsBtn_Click(WaveMainForm.DownloadsBtn, Nothing)
                     ContextMenuStrip1.Hide()
                 Catch ex As Exception
                     Dim isafile As [Boolean]
