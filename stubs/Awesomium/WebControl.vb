@@ -42,6 +42,12 @@ Namespace Windows.Forms
             UI = If(SynchronizationContext.Current, New WindowsFormsSynchronizationContext())
         End Sub
 
+        ' Mono leaves the view's docking undone when the control is sized before it is shown.
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            PerformLayout()
+        End Sub
+
         Public ReadOnly Property HTML As String = ""
         Public ReadOnly Property Title As String = ""
 
