@@ -72,6 +72,16 @@ Public Class BrowsingTests
     End Sub
 
     <Fact>
+    Sub AFailedLoadShowsItsErrorPageInItsOwnTabNotTheSelectedOne()
+        Run(Sub()
+                Tab.Open(Path.Combine(Path.GetTempPath(), "wave-tests", "missing too.html"), False, True)
+                Dim failing = Tab.SelectedBrowser
+                Assert.Equal("Selected", OpenTab(Page("j8c.html", "<title>Selected</title>")).Title)
+                Assert.True(WaitFor(Function() failing.HTML.Contains("FILE_NOT_FOUND")))
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub PageMenuEnablesItsItemsByWhatIsUnderThePointer()
         Run(Sub()
                 Dim main = Forms.WaveMainForm

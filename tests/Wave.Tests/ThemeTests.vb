@@ -95,6 +95,31 @@ Public Class ThemeTests
     End Sub
 
     <Fact>
+    Sub UploadRefusesAThemeTheServerHasUnderThatDisplayName()
+        Run(Sub()
+                Dim themes = Forms.ThemesForm
+                Listed("Taken by You", "#404000")
+                themes.ListBox1.SelectedItem = "Taken by You"
+                Dim served = Path.Combine(Stubs, "www/themes/theme.Taken by tester.shaniotheme")
+                IO.File.WriteAllText(served, Theme("Taken by tester", "#404000"))
+                Try
+                    Raise(themes.Label18, "Click", EventArgs.Empty)
+                    themes.EmailBox.Text = ""
+                    themes.EmailBox.Text = "tester@example.org"
+                    Dim said As List(Of String) = Nothing
+                    said = Answering("OK", Sub()
+                                               Raise(themes.Button1, "Click", EventArgs.Empty)
+                                               Assert.True(WaitFor(Function() themes.Button1.Enabled, 30))
+                                           End Sub)
+                    Assert.StartsWith("That theme with that same display name already exists.", said.Single())
+                Finally
+                    IO.File.Delete(served)
+                    themes.Hide()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub UploadMailsAConfirmationCodeAndOnceItIsTypedPutsTheThemeOnTheServer()
         Run(Sub()
                 Dim themes = Forms.ThemesForm
