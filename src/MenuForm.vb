@@ -11,10 +11,10 @@ Public Class MenuForm
     End Sub
 
     ''' <summary>
-    ''' This handler is wired to KeyDown despite its name, so it runs on every key press alongside
-    ''' TextBox3_KeyDown.
+    ''' Stores the home page on every change, so the last key typed is kept too; TextBox3_KeyDown
+    ''' stores it again before each key.
     ''' </summary>
-    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.KeyDown
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", TextBox3.Text)
     End Sub
 

@@ -7,8 +7,11 @@ Public Class MenuTests
         Run(Sub()
                 Dim menu = Forms.MenuForm
                 Dim home = New Uri(Page("j16.html", "<title>Home</title>")).ToString
-                menu.TextBox3.Text = home
-                Raise(menu.TextBox3, "KeyDown", New KeyEventArgs(Keys.L))
+                menu.TextBox3.Text = ""
+                For Each typed In home
+                    Raise(menu.TextBox3, "KeyDown", New KeyEventArgs(Keys.A))
+                    menu.TextBox3.AppendText(typed)
+                Next
                 Assert.Equal(home, Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Homepage"))
                 Raise(Forms.WaveMainForm.AddTab, "Click", EventArgs.Empty)
                 Assert.Equal("Home", Loaded(Tab.SelectedBrowser).Title)
