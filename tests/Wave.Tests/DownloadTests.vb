@@ -1,6 +1,14 @@
 Imports System.IO
 
 Public Class DownloadTests
+    ''' <summary>Puts file into Downloads and opens the Downloads window by its button; returns the file's place in its lists.</summary>
+    Private Shared Function Listed(file As String) As Integer
+        Directory.CreateDirectory(Downloads)
+        IO.File.WriteAllText(file, "downloaded")
+        Raise(Forms.WaveMainForm.DownloadsBtn, "Click", EventArgs.Empty)
+        Return Forms.DownloadManager.ListBox2.Items.Cast(Of String).ToList().FindIndex(Function(item) item.EndsWith(Path.GetFileName(file)))
+    End Function
+
     <Fact>
     Sub ADownloadIsSavedIntoDownloadsAndListedAsDownloadedToday()
         Run(Sub()
@@ -21,12 +29,9 @@ Public Class DownloadTests
     <Fact>
     Sub DownloadsWindowListsTheDownloadedFilesWithTheirDate()
         Run(Sub()
-                Directory.CreateDirectory(Downloads)
                 Dim file = Path.Combine(Downloads, "j15.txt")
-                IO.File.WriteAllText(file, "listed")
-                Raise(Forms.WaveMainForm.DownloadsBtn, "Click", EventArgs.Empty)
+                Dim index = Listed(file)
                 Dim manager = Forms.DownloadManager
-                Dim index = manager.ListBox2.Items.Cast(Of String).ToList().FindIndex(Function(item) item.EndsWith("j15.txt"))
                 Assert.Equal("j15.txt downloaded on " & IO.File.GetCreationTime(file).Date & vbNewLine, manager.ListBox1.Items(index))
                 manager.Hide()
             End Sub)
@@ -35,12 +40,9 @@ Public Class DownloadTests
     <Fact>
     Sub DeleteKeyInTheDownloadsWindowDeletesTheSelectedFile()
         Run(Sub()
-                Directory.CreateDirectory(Downloads)
                 Dim file = Path.Combine(Downloads, "j15 deleted.txt")
-                IO.File.WriteAllText(file, "deleted")
-                Raise(Forms.WaveMainForm.DownloadsBtn, "Click", EventArgs.Empty)
                 Dim manager = Forms.DownloadManager
-                manager.ListBox1.SelectedIndex = manager.ListBox2.Items.Cast(Of String).ToList().FindIndex(Function(item) item.EndsWith("j15 deleted.txt"))
+                manager.ListBox1.SelectedIndex = Listed(file)
                 Assert.Empty(Answering("No", Sub() Raise(manager.ListBox1, "KeyUp", New KeyEventArgs(Keys.Delete))))
                 Assert.False(IO.File.Exists(file))
                 Assert.DoesNotContain(manager.ListBox1.Items.Cast(Of String), Function(item) item.StartsWith("j15 deleted.txt"))
