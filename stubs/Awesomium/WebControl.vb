@@ -276,9 +276,13 @@ Namespace Windows.Forms
             Return Nothing
         End Function
 
-        Private Function AddressAt(index As Integer, pattern As String) As Uri
-            Dim found = MatchAt(index, pattern)
+        ' The address in group 2 of a link or image match, made absolute; Nothing without a match.
+        Private Function Address(found As Match) As Uri
             Return If(found Is Nothing, Nothing, New Uri(CurrentSource, WebUtility.HtmlDecode(found.Groups(2).Value)))
+        End Function
+
+        Private Function AddressAt(index As Integer, pattern As String) As Uri
+            Return Address(MatchAt(index, pattern))
         End Function
 
         ' Wave passes the screen point where its menu item was clicked, so the image of the last
@@ -307,7 +311,7 @@ Namespace Windows.Forms
             End If
             Dim link = MatchAt(index, LinkPattern)
             If link Is Nothing Then Return
-            Dim target = AddressAt(index, LinkPattern)
+            Dim target = Address(link)
             If Regex.IsMatch(link.Value, "target\s*=\s*[""']_blank", RegexOptions.IgnoreCase) Then
                 RaiseEvent ShowCreatedWebView(Me, New ShowCreatedWebViewEventArgs With {.TargetURL = target})
             Else
