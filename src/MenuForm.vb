@@ -11,10 +11,11 @@ Public Class MenuForm
     End Sub
 
     ''' <summary>
-    ''' Stores the home page on every change, so the last key typed is kept too; TextBox3_KeyDown
-    ''' stores it again before each key.
+    ''' Stores the home page after each key, so the last key typed is kept too; TextBox3_KeyDown
+    ''' stores it before each key. TextChanged would also fire for the designer's text when the menu
+    ''' is created, and overwrite the stored home page.
     ''' </summary>
-    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.KeyUp
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", TextBox3.Text)
     End Sub
 

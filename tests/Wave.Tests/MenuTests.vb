@@ -7,10 +7,15 @@ Public Class MenuTests
         Run(Sub()
                 Dim menu = Forms.MenuForm
                 Dim home = New Uri(Page("j16.html", "<title>Home</title>")).ToString
+                Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", home)
+                Using created As New MenuForm
+                End Using
+                Assert.Equal(home, Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Homepage"))
                 menu.TextBox3.Text = ""
                 For Each typed In home
                     Raise(menu.TextBox3, "KeyDown", New KeyEventArgs(Keys.A))
                     menu.TextBox3.AppendText(typed)
+                    Raise(menu.TextBox3, "KeyUp", New KeyEventArgs(Keys.A))
                 Next
                 Assert.Equal(home, Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Homepage"))
                 Raise(Forms.WaveMainForm.AddTab, "Click", EventArgs.Empty)
