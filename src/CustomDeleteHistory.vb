@@ -50,6 +50,9 @@ Public Class CustomDeleteHistory
         For i = 0 To CheckedListbox1.Items.Count - 1
             CheckedListbox1.SelectedIndex = i
         Next
+        ' Selecting the last row scrolled the list down; back at the top, the first row shown stays
+        ' in the list while the rows are removed from the last one up.
+        CheckedListbox1.TopIndex = 0
         Try
             Dim alltextal = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
             For x = CheckedListbox1.SelectedIndices.Count - 1 To 0 Step -1

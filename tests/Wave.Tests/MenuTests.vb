@@ -72,6 +72,22 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Sub CustomDeleteAllEmptiesAHistoryLongerThanTheListShows()
+        Run(Sub()
+                Dim main = Forms.WaveMainForm
+                Dim visited = Enumerable.Range(1, 30).Select(Function(n) "http://visited" & n & ".example/").ToArray()
+                File.WriteAllLines(Documents & "/his.txt", visited)
+                main.URL.AutoCompleteCustomSource.AddRange(visited)
+                Raise(Forms.MenuForm.Label9, "Click", EventArgs.Empty)
+                Dim custom = Forms.CustomDeleteHistory
+                Assert.Equal({"Deleted succesfully"}, Answering("OK", Sub() Raise(custom.Label2, "Click", EventArgs.Empty)))
+                Assert.Empty(File.ReadAllText(Documents & "/his.txt").Trim())
+                Assert.Equal(0, main.URL.AutoCompleteCustomSource.Count)
+                Assert.True(main.Visible AndAlso Not custom.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub DeleteHistoryResetsTheHistoryAndClearsWindowsTracks()
         Run(Sub()
                 Dim main = Forms.WaveMainForm
