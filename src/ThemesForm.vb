@@ -38,6 +38,8 @@ Public Class ThemesForm
     Dim AddTheme As Boolean
     Dim DownloadThemeInt As Integer = 1
     Dim AlreadyUploading As Boolean
+    ' TextBox2's text, kept on the UI thread for the upload worker to read.
+    Dim TypedCode As String = ""
 
     Dim HideItems As New List(Of String)
 
@@ -364,18 +366,20 @@ Public Class ThemesForm
                     Me.UploadTheme.CancelAsync()
                 End If
 
-                Do Until TextBox2.Text = SecCode
+                Do Until TypedCode = SecCode
                     If UploadTheme.CancellationPending Then
                         Exit Sub
                     End If
-                    If TextBox2.Text = SecCode Then
+                    If TypedCode = SecCode Then
                         StatusTextUpload = "Confirmation is correct!!!"
                         UploadTheme.ReportProgress(1)
                         Exit Do
-                    ElseIf TextBox2.Text.Count = 12 Then
+                    ElseIf TypedCode.Count = 12 Then
                         StatusTextUpload = "Confirmation is incorrect."
                         UploadTheme.ReportProgress(1)
                     End If
+                    ' A pause between turns, so the progress reports leave the UI thread time for the user.
+                    Threading.Thread.Sleep(100)
                 Loop
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "ConfirmedEmail", EmailBox.Text.ToLower, Microsoft.Win32.RegistryValueKind.String)
 
@@ -467,6 +471,10 @@ Public Class ThemesForm
             EmailBox.Enabled = True
             Button1.Text = "I agree to the Terms and Conditions and Upload my theme"
         End If
+    End Sub
+
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
+        TypedCode = TextBox2.Text
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -678,10 +686,10 @@ Public Class ThemesForm
                                 ListBox1.Items.Remove(chosenitem)
                             End If
                         Next
+                        StatusLabelBottom.Text = "Theme removed"
                     End If
                     Me.Show()
                     ComboBox1.SelectedIndex = 0
-                    StatusLabelBottom.Text = "Theme removed"
                 Catch ex As Exception
                     MsgBox("Couldn't delete theme.", MsgBoxStyle.OkOnly, "Wave")
                     Me.Show()

@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.IO
 Imports System.Text.RegularExpressions
 
@@ -62,10 +63,12 @@ Public Class ThemeTests
                 themes.ListBox1.SelectedItem = "Doomed by You"
                 Answering("Yes", Sub() Raise(themes.ListBox1, "KeyDown", New KeyEventArgs(Keys.Delete)))
                 Assert.DoesNotContain("Doomed by You", themes.ListBox1.Items.Cast(Of String))
+                Assert.Equal("Theme removed", themes.StatusLabelBottom.Text)
                 Assert.True(IO.File.Exists(file))
                 themes.ListBox1.SelectedItem = "Wave Default Theme"
                 Answering("Yes", Sub() Raise(themes.ListBox1, "KeyDown", New KeyEventArgs(Keys.Delete)))
                 Assert.Contains("Wave Default Theme", themes.ListBox1.Items.Cast(Of String))
+                Assert.Equal("Can't delete this theme", themes.StatusLabelBottom.Text)
                 Raise(Forms.WaveMainForm, "FormClosed", New FormClosedEventArgs(CloseReason.UserClosing))
                 Assert.False(IO.File.Exists(file))
                 Assert.True(IO.File.Exists(Documents & "/Themes/theme.Default Theme By Midenor.shaniotheme"))
@@ -119,31 +122,86 @@ Public Class ThemeTests
             End Sub)
     End Sub
 
+    ''' <summary>Lists a new theme "by You", selects it and opens the upload panel; returns the theme's name.</summary>
+    Private Shared Function Opened() As String
+        Dim name = "Upload" & Date.Now.ToString("HHmmssfff")
+        Listed(name & " by You", "#203040")
+        Forms.ThemesForm.ListBox1.SelectedItem = name & " by You"
+        Raise(Forms.ThemesForm.Label18, "Click", EventArgs.Empty)
+        Return name
+    End Function
+
+    ''' <summary>Asks for an upload as address, answering Yes to the e-mail; returns the code that was mailed.</summary>
+    Private Shared Function Mailed(address As String) As String
+        Dim themes = Forms.ThemesForm
+        themes.EmailBox.Text = address
+        Dim mail = Path.Combine(Stubs, "run/mail")
+        Dim before = If(Directory.Exists(mail), Directory.GetFiles(mail), {})
+        Answering("Yes", Sub()
+                             Raise(themes.Button1, "Click", EventArgs.Empty)
+                             Assert.True(WaitFor(Function() Directory.Exists(mail) AndAlso Directory.GetFiles(mail).Except(before).Any(), 30))
+                         End Sub)
+        themes.TextBox2.Clear()
+        Return Regex.Match(File.ReadAllText(Directory.GetFiles(mail).Except(before).Single()), "is: ([A-Z0-9]{12})").Groups(1).Value
+    End Function
+
+    ''' <summary>Types text into box key by key, as the user does.</summary>
+    Private Shared Sub Type(box As TextBox, text As String)
+        For Each key In text
+            Raise(box, "KeyDown", New KeyEventArgs(Keys.A))
+            box.AppendText(key)
+            Raise(box, "KeyUp", New KeyEventArgs(Keys.A))
+            WaitFor(Function() False, 0.02)
+        Next
+    End Sub
+
+    ''' <summary>Types the code that was mailed and returns what Wave said until the upload ended.</summary>
+    Private Shared Function Confirmed(code As String) As List(Of String)
+        Return Answering("OK", Sub()
+                                   Type(Forms.ThemesForm.TextBox2, code)
+                                   Assert.True(WaitFor(Function() Forms.ThemesForm.Button1.Enabled, 30))
+                               End Sub)
+    End Function
+
     <Fact>
     Sub UploadMailsAConfirmationCodeAndOnceItIsTypedPutsTheThemeOnTheServer()
         Run(Sub()
                 Dim themes = Forms.ThemesForm
-                Dim name = "Upload" & Date.Now.ToString("HHmmssfff")
-                Listed(name & " by You", "#203040")
-                themes.ListBox1.SelectedItem = name & " by You"
-                Raise(themes.Label18, "Click", EventArgs.Empty)
+                Dim name = Opened()
                 themes.EmailBox.Text = "not an address"
                 Assert.Equal({"Your email address is not valid, please check it."}, Answering("OK", Sub() Raise(themes.Button1, "Click", EventArgs.Empty)))
-                themes.EmailBox.Text = "tester@example.org"
-                Dim mail = Path.Combine(Stubs, "run/mail")
-                Dim before = If(Directory.Exists(mail), Directory.GetFiles(mail), {})
                 Dim served = Path.Combine(Stubs, "www/themes/theme." & name & " by tester.shaniotheme")
                 Try
-                    Answering("Yes", Sub()
-                                         Raise(themes.Button1, "Click", EventArgs.Empty)
-                                         Assert.True(WaitFor(Function() Directory.Exists(mail) AndAlso Directory.GetFiles(mail).Except(before).Any(), 30))
-                                     End Sub)
-                    Dim code = Regex.Match(File.ReadAllText(Directory.GetFiles(mail).Except(before).Single()), "is: ([A-Z0-9]{12})").Groups(1).Value
-                    Answering("OK", Sub()
-                                        themes.TextBox2.Text = code
-                                        Assert.True(WaitFor(Function() themes.Button1.Enabled, 30))
-                                    End Sub)
+                    Assert.StartsWith("Upload successful!", Confirmed(Mailed("tester@example.org")).Single())
                     Assert.Equal(name & " by tester", File.ReadAllLines(served)(0))
+                Finally
+                    File.Delete(served)
+                    themes.Hide()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub UploadSaysAWrongCodeIsIncorrectAndThenTakesTheRightOne()
+        Run(Sub()
+                Dim themes = Forms.ThemesForm
+                Dim served = Path.Combine(Stubs, "www/themes/theme." & Opened() & " by checker.shaniotheme")
+                Try
+                    Dim code = Mailed("checker@example.org")
+                    Dim wrong = If(code.StartsWith("A"), "B", "A") & code.Substring(1)
+                    Dim reports = 0
+                    Dim counted As ProgressChangedEventHandler = Sub() reports += 1
+                    AddHandler themes.UploadTheme.ProgressChanged, counted
+                    Type(themes.TextBox2, wrong)
+                    Assert.True(WaitFor(Function() themes.Button1.Text = "Confirmation is incorrect.", 10))
+                    reports = 0
+                    WaitFor(Function() False, 1)
+                    RemoveHandler themes.UploadTheme.ProgressChanged, counted
+                    Assert.InRange(reports, 1, 20)
+                    Assert.False(File.Exists(served))
+                    themes.TextBox2.Clear()
+                    Assert.StartsWith("Upload successful!", Confirmed(code).Single())
+                    Assert.True(File.Exists(served))
                 Finally
                     File.Delete(served)
                     themes.Hide()
