@@ -243,6 +243,8 @@ Public Class WaveMainForm
             End If
         End If
         Settings.Load()
+        ' Mono gives a text box its own menu, which it shows instead of the ContextMenuStrip.
+        URL.ContextMenu = Nothing
         borderwidth = LeftBorder.Width
         TitlebarHeight = Titlebar.Height
         ' Records the pre-maximize size and location so a double-click or a drag can restore them.
@@ -338,13 +340,14 @@ Public Class WaveMainForm
     End Sub
 
     Private Sub ToolStripMenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem22.Click
-        ' Copies the text before the first "/". Example: "a.b/c" gives "a.b". With no "/", IndexOf
-        ' returns -1 and Substring throws.
-        Clipboard.SetText(URL.Text.Substring(0, URL.Text.IndexOf("/")))
+        ' Copies the text after "://" (all of it when there is none) up to the first "/". Example:
+        ' "http://a.b/c" and "a.b/c" both give "a.b". With no "/", IndexOf returns -1 and Substring throws.
+        Dim Address As String = URL.Text.Split({"://"}, 2, StringSplitOptions.None).Last
+        Clipboard.SetText(Address.Substring(0, Address.IndexOf("/")))
     End Sub
 
     Private Sub ToolStripMenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem23.Click
-        Clipboard.SetText(URL.Text.Substring(URL.Text.IndexOf("://") + 1))
+        Clipboard.SetText(URL.Text.Split({"://"}, 2, StringSplitOptions.None).Last)
 
     End Sub
 

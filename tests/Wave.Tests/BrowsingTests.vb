@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Net
+Imports System.Reflection
 
 Public Class BrowsingTests
     <Fact>
@@ -38,6 +39,10 @@ Public Class BrowsingTests
                 Assert.False(main.TabsPanel.Controls.Contains(longTab))
                 main.ReopenLastClosedTabToolStripMenuItem.PerformClick()
                 Assert.Equal(New Uri(longPage), Loaded(Tab.SelectedBrowser).Source)
+                For Each close In main.TabsPanel.Controls.OfType(Of Label)().Where(Function(label) label.Name.EndsWith("Close")).ToList()
+                    Raise(close, "Click", EventArgs.Empty)
+                Next
+                Assert.Equal("Wave home", Loaded(Tab.SelectedBrowser).Title)
             End Sub)
     End Sub
 
@@ -172,9 +177,18 @@ Public Class BrowsingTests
     End Sub
 
     <Fact>
-    Sub AddressBarMenuCopiesTheHostCutsAndPastes()
+    Sub AddressBarShowsItsMenuOnRightClickWhoseItemsCopyTheHostAndTheTextAfterTheScheme()
         Run(Sub()
                 Dim main = Forms.WaveMainForm
+                OpenTab("http://midenor.example/wave")
+                Dim released = Message.Create(main.URL.Handle, &H205, New IntPtr(2), New IntPtr(5 << 16 Or 5))
+                GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.URL, {released})
+                Assert.True(main.URLRightClick.Visible)
+                main.ToolStripMenuItem22.PerformClick()
+                Assert.Equal("midenor.example", Clipboard.GetText())
+                main.ToolStripMenuItem23.PerformClick()
+                Assert.Equal("midenor.example/wave", Clipboard.GetText())
+                main.URLRightClick.Close()
                 main.URL.Text = "midenor.example/wave"
                 main.ToolStripMenuItem22.PerformClick()
                 Assert.Equal("midenor.example", Clipboard.GetText())
