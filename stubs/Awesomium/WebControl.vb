@@ -105,12 +105,15 @@ Namespace Windows.Forms
             View.Paste()
         End Sub
 
+        ' Mono sizes the view to one line when its font changes, so it is laid out again to fill the control.
         Public Sub ZoomIn()
             View.Font = New Font(View.Font.FontFamily, View.Font.Size + 1)
+            PerformLayout()
         End Sub
 
         Public Sub ZoomOut()
             View.Font = New Font(View.Font.FontFamily, Math.Max(1, View.Font.Size - 1))
+            PerformLayout()
         End Sub
 
         Public Sub CopyLinkAddress()
@@ -176,9 +179,14 @@ Namespace Windows.Forms
                 If answer.IsDocument Then
                     Dim text As String
                     Using reader As New StreamReader(answer.Body)
-                        text = reader.ReadToEnd()
+                        text = If(answer.Type.StartsWith("image/"), "", reader.ReadToEnd())
                     End Using
-                    If Not answer.Type.Contains("html") Then text = "<html><body><pre>" & WebUtility.HtmlEncode(text) & "</pre></body></html>"
+                    ' An image opened as a page is shown in a document of its own, titled by its address.
+                    If answer.Type.StartsWith("image/") Then
+                        text = "<html><body><img src=""" & WebUtility.HtmlEncode(url.ToString) & """></body></html>"
+                    ElseIf Not answer.Type.Contains("html") Then
+                        text = "<html><body><pre>" & WebUtility.HtmlEncode(text) & "</pre></body></html>"
+                    End If
                     outcome = Sub()
                                   If answer.Unauthorized Then RaiseEvent LoginRequest(Me, New LoginRequestEventArgs)
                                   If record Then Remember(url)
@@ -228,7 +236,7 @@ Namespace Windows.Forms
 
             Public ReadOnly Property IsDocument As Boolean
                 Get
-                    Return Type.StartsWith("text/") AndAlso Not Disposition.StartsWith("attachment")
+                    Return (Type.StartsWith("text/") OrElse Type.StartsWith("image/")) AndAlso Not Disposition.StartsWith("attachment")
                 End Get
             End Property
         End Class
@@ -240,6 +248,7 @@ Namespace Windows.Forms
             If url.IsFile Then
                 Dim extension = Path.GetExtension(url.LocalPath).ToLowerInvariant()
                 Dim type = If(extension = ".html" OrElse extension = ".htm", "text/html", If(extension = ".txt", "text/plain", "application/octet-stream"))
+                If {".png", ".gif", ".bmp", ".jpg", ".jpeg"}.Contains(extension) Then type = "image/" & extension.Substring(1)
                 Return New Answer With {.Body = File.OpenRead(url.LocalPath), .Length = New FileInfo(url.LocalPath).Length, .Type = type, .FileName = name}
             End If
             Dim response As HttpWebResponse

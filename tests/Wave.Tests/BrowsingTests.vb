@@ -98,12 +98,20 @@ Public Class BrowsingTests
                 PointAt(browser, "picture.png", MouseButtons.Right)
                 Assert.False(main.ToolStripMenuItem7.Enabled OrElse main.ToolStripMenuItem8.Enabled)
                 Assert.True(main.ToolStripMenuItem9.Enabled AndAlso main.ToolStripMenuItem17.Enabled AndAlso main.ToolStripMenuItem12.Enabled)
-                Assert.Equal(New Uri(New Uri(address), "picture.png").ToString, main.ImgToCopy)
+                Dim picture = New Uri(New Uri(address), "picture.png")
+                Assert.Equal(picture.ToString, main.ImgToCopy)
                 View(browser).Select(View(browser).Text.IndexOf("words"), 5)
                 PointAt(browser, "words", MouseButtons.Right)
                 Assert.True(main.ToolStripMenuItem14.Enabled AndAlso main.SearchForToolStripMenuItem.Visible)
                 Assert.Equal("words", main.SrchText)
+                Using image As New Bitmap(2, 2)
+                    image.Save(picture.LocalPath)
+                End Using
+                PointAt(browser, "picture.png", MouseButtons.Right)
                 main.ContextMenuStrip1.Close()
+                main.ToolStripMenuItem9.PerformClick()
+                Assert.Equal(picture.ToString, Loaded(Tab.SelectedBrowser).Title)
+                Assert.False(File.Exists(Path.Combine(Downloads, "picture.png")))
             End Sub)
     End Sub
 
@@ -229,9 +237,11 @@ Public Class BrowsingTests
                 Raise(menu.ZoomIn, "Click", EventArgs.Empty)
                 Assert.Equal((percent + 20) & "%", menu.Label4.Text)
                 Assert.True(View(browser).Font.Size > size)
+                Assert.Equal(browser.ClientSize, View(browser).Size)
                 Raise(menu.ZoomOut, "Click", EventArgs.Empty)
                 Assert.Equal(percent & "%", menu.Label4.Text)
                 Assert.Equal(size, View(browser).Font.Size)
+                Assert.Equal(browser.ClientSize, View(browser).Size)
             End Sub)
     End Sub
 End Class
