@@ -72,7 +72,11 @@ Module Tab
         AddHandler webbrowser.TitleChanged, AddressOf TitleChanged
         AddHandler webbrowser.ShowContextMenu, AddressOf WebContextMenu
         AddHandler webbrowser.PrintComplete, AddressOf PrintDone
+        ' WebCore's events are shared by every tab, so their handlers are taken off before they are
+        ' added: each download is handled once, whatever the number of tabs.
+        RemoveHandler WebCore.Download, AddressOf Downloading
         AddHandler WebCore.Download, AddressOf Downloading
+        RemoveHandler WebCore.DownloadBegin, AddressOf DownloadStarted
         AddHandler WebCore.DownloadBegin, AddressOf DownloadStarted
         AddHandler webbrowser.LoadingFrame, AddressOf WebbrowserNavigating
         AddHandler webbrowser.LoadingFrameComplete, AddressOf WebbrowserNavigated
@@ -175,8 +179,6 @@ Module Tab
         RemoveHandler WebBrowser.TitleChanged, AddressOf TitleChanged
         RemoveHandler WebBrowser.ShowContextMenu, AddressOf WebContextMenu
         RemoveHandler WebBrowser.PrintComplete, AddressOf PrintDone
-        RemoveHandler WebCore.Download, AddressOf Downloading
-        RemoveHandler WebCore.DownloadBegin, AddressOf DownloadStarted
         RemoveHandler WebBrowser.LoadingFrame, AddressOf WebbrowserNavigating
         RemoveHandler WebBrowser.LoadingFrameComplete, AddressOf WebbrowserNavigated
         RemoveHandler WebBrowser.ShowCreatedWebView, AddressOf NewWindow

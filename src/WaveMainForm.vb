@@ -583,15 +583,15 @@ Public Class WaveMainForm
             DownloadManager.Show()
         End If
         Dim DownloadingAlready As Boolean
-        ' DownloadingAlready ends True only when every item is an in-progress entry. An empty list
-        ' gives False, so the list is rebuilt.
+        ' DownloadingAlready ends True as soon as one item is an in-progress entry, so the list stays
+        ' while a download runs. An empty list gives False, so the list is rebuilt.
         For Each ListBoxItem In DownloadManager.ListBox1.Items
             Dim [String] As String = ListBoxItem
             If [String].StartsWith("Currently downloading") Then
                 DownloadingAlready = True
+                Exit For
             Else
                 DownloadingAlready = False
-                Exit For
             End If
         Next
         If Not DownloadingAlready Then

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports Awesomium.Core
 
 Public Class DownloadTests
     ''' <summary>Puts file into Downloads and opens the Downloads window by its button; returns the file's place in its lists.</summary>
@@ -10,19 +11,37 @@ Public Class DownloadTests
     End Function
 
     <Fact>
-    Sub ADownloadIsSavedIntoDownloadsAndListedAsDownloadedToday()
+    Sub ADownloadIsSavedIntoDownloadsAndListedAsDownloadedTodayOnceWhateverTheTabsOpen()
         Run(Sub()
                 Dim main = Forms.WaveMainForm
+                Dim manager = Forms.DownloadManager
                 Dim saved = Path.Combine(Downloads, "j14.zip")
                 File.Delete(saved)
                 Dim shown As New List(Of String)
                 AddHandler main.DownloadsBtn.TextChanged, Sub() shown.Add(main.DownloadsBtn.Text)
+                OpenTab("about:blank")
                 Tab.Open(Page("j14.zip", "zipped"), False, True)
                 Assert.True(WaitFor(Function() shown.LastOrDefault() = "Downloads"))
-                Assert.StartsWith("Downloading (", shown.First())
+                Assert.Equal({"Downloading (1)", "Downloading (0)", "Downloads"}, shown)
                 Assert.Equal("zipped", File.ReadAllText(saved))
-                Assert.Contains("j14.zip downloaded today" & vbNewLine, Forms.DownloadManager.ListBox1.Items.Cast(Of String))
+                Assert.Single(manager.ListBox1.Items.Cast(Of String), "j14.zip downloaded today" & vbNewLine)
                 WaitFor(Function() Not main.SlideInTab.Enabled)
+                File.Delete(Path.Combine(Downloads, "j14 second.zip"))
+                Dim kept = False
+                Dim clicked As EventHandler(Of DownloadBeginEventArgs) = Sub()
+                                                                             Raise(main.DownloadsBtn, "Click", EventArgs.Empty)
+                                                                             kept = manager.ListBox1.Items.Cast(Of String).Any(Function(item) item.StartsWith("Currently downloading j14 second.zip"))
+                                                                         End Sub
+                AddHandler WebCore.DownloadBegin, clicked
+                Try
+                    Tab.SelectedBrowser.Source = New Uri(Page("j14 second.zip", "zipped again"))
+                    Assert.True(WaitFor(Function() manager.ListBox1.Items.Contains("j14 second.zip downloaded today" & vbNewLine)))
+                Finally
+                    RemoveHandler WebCore.DownloadBegin, clicked
+                End Try
+                Assert.True(kept)
+                Assert.Equal("Downloads", main.DownloadsBtn.Text)
+                manager.Hide()
             End Sub)
     End Sub
 
