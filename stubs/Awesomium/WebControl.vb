@@ -178,14 +178,15 @@ Namespace Windows.Forms
                 Dim answer = Request(url)
                 If answer.IsDocument Then
                     Dim text As String
-                    Using reader As New StreamReader(answer.Body)
-                        text = If(answer.Type.StartsWith("image/"), "", reader.ReadToEnd())
-                    End Using
-                    ' An image opened as a page is shown in a document of its own, titled by its address.
                     If answer.Type.StartsWith("image/") Then
+                        ' An image opened as a page is shown in a document of its own, titled by its address.
+                        answer.Body.Dispose()
                         text = "<html><body><img src=""" & WebUtility.HtmlEncode(url.ToString) & """></body></html>"
-                    ElseIf Not answer.Type.Contains("html") Then
-                        text = "<html><body><pre>" & WebUtility.HtmlEncode(text) & "</pre></body></html>"
+                    Else
+                        Using reader As New StreamReader(answer.Body)
+                            text = reader.ReadToEnd()
+                        End Using
+                        If Not answer.Type.Contains("html") Then text = "<html><body><pre>" & WebUtility.HtmlEncode(text) & "</pre></body></html>"
                     End If
                     outcome = Sub()
                                   If answer.Unauthorized Then RaiseEvent LoginRequest(Me, New LoginRequestEventArgs)

@@ -101,12 +101,10 @@ Public Class ThemeTests
     Sub UploadRefusesAThemeTheServerHasUnderThatDisplayName()
         Run(Sub()
                 Dim themes = Forms.ThemesForm
-                Listed("Taken by You", "#404000")
-                themes.ListBox1.SelectedItem = "Taken by You"
-                Dim served = Path.Combine(Stubs, "www/themes/theme.Taken by tester.shaniotheme")
-                IO.File.WriteAllText(served, Theme("Taken by tester", "#404000"))
+                Dim name = Opened()
+                Dim served = Path.Combine(Stubs, "www/themes/theme." & name & " by tester.shaniotheme")
+                IO.File.WriteAllText(served, Theme(name & " by tester", "#404000"))
                 Try
-                    Raise(themes.Label18, "Click", EventArgs.Empty)
                     themes.EmailBox.Text = ""
                     themes.EmailBox.Text = "tester@example.org"
                     Dim said As List(Of String) = Nothing
