@@ -590,8 +590,6 @@ Public Class WaveMainForm
             If [String].StartsWith("Currently downloading") Then
                 DownloadingAlready = True
                 Exit For
-            Else
-                DownloadingAlready = False
             End If
         Next
         If Not DownloadingAlready Then
