@@ -75,15 +75,15 @@ Public Class DownloadManager
     Private Sub Listbox1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ListBox1.DrawItem
         ' With an empty list, e.Index is -1 and Items.Item throws. The error is skipped here.
         On Error Resume Next
-        ' These are equality tests, so an item whose state combines flags, such as Selected with
-        ' Focus, matches neither branch.
-        If e.State = DrawItemState.Selected Then
+        ' The state may combine flags, such as Selected with Focus: any state with Selected draws the
+        ' highlight, and every other state the plain item.
+        If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
             e.DrawBackground()
             Dim b As Font = New Font(e.Font.FontFamily, e.Font.Size, FontStyle.Bold)
             ' Starting one pixel down leaves the top separator line visible above the highlight.
             e.Graphics.FillRectangle(New SolidBrush(Settings.TabSelectedColor), e.Bounds.X, e.Bounds.Y + 1, e.Bounds.Width, e.Bounds.Height - 1)
             e.Graphics.DrawString(ListBox1.Items.Item(CType(e.Index, Int32)), b, New SolidBrush(Settings.TextColor), e.Bounds)
-        ElseIf e.State = DrawItemState.None Then
+        Else
             e.DrawBackground()
             e.Graphics.DrawString(ListBox1.Items.Item(CType(e.Index, Int32)), e.Font, New SolidBrush(Settings.TextColor), e.Bounds)
             e.Graphics.DrawLine(New Pen(Settings.WindowColor), e.Bounds.X, e.Bounds.Y + e.Bounds.Height, e.Bounds.X + e.Bounds.Width, e.Bounds.Y + e.Bounds.Height)
@@ -156,13 +156,11 @@ Public Class DownloadManager
                     ContextMenuStrip1.Hide()
                 Catch ex As Exception
                     Dim isafile As [Boolean]
-                    ' isafile ends True only when every entry starts with "Currently downloading".
-                    ' An empty list or the first finished entry leaves it False.
+                    ' isafile ends True as soon as one entry starts with "Currently downloading". An
+                    ' empty list, or one with finished entries only, leaves it False.
                     For Each item As String In ListBox1.Items
                         If item.StartsWith("Currently downloading") Then
                             isafile = True
-                        Else
-                            isafile = False
                             Exit For
                         End If
                     Next
@@ -206,8 +204,6 @@ Public Class DownloadManager
                             For Each item As String In ListBox1.Items
                                 If item.StartsWith("Currently downloading") Then
                                     isafile = True
-                                Else
-                                    isafile = False
                                     Exit For
                                 End If
                             Next

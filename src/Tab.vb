@@ -264,7 +264,11 @@ Module Tab
         IsDragging = False
     End Sub
     Public Sub PrintRequest(ByVal sender As Object, ByVal e As PrintRequestEventArgs)
-        If WaveMainForm.PrintBtn.Text = "Processing" Then e.Cancel = True
+        ' The Print button hands on no event arguments.
+        If WaveMainForm.PrintBtn.Text = "Processing" Then
+            If e IsNot Nothing Then e.Cancel = True
+            Exit Sub
+        End If
         WaveMainForm.PrintBtn.Text = "Processing"
         SelectedBrowser.PrintToFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "/Midenor Programs/Wave", PrintConfig.Default)
     End Sub
@@ -297,12 +301,15 @@ Module Tab
             Else
                 Try
                     My.Computer.FileSystem.DeleteFile(e.SelectedFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
-                    DownloadManager.ListBox1.Items.Clear()
-                    DownloadManager.ListBox2.Items.Clear()
-                    For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Downloads")
-                        DownloadManager.ListBox2.Items.Add(foundFile)
-                        DownloadManager.ListBox1.Items.Add(My.Computer.FileSystem.GetName(foundFile) & " downloaded on " & My.Computer.FileSystem.GetFileInfo(foundFile).CreationTime.Date & vbNewLine)
-                    Next
+                    ' The lists are rebuilt from the folder only while no download is in progress.
+                    If Not DownloadManager.ListBox1.Items.Cast(Of String).Any(Function(item) item.StartsWith("Currently downloading")) Then
+                        DownloadManager.ListBox1.Items.Clear()
+                        DownloadManager.ListBox2.Items.Clear()
+                        For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Downloads")
+                            DownloadManager.ListBox2.Items.Add(foundFile)
+                            DownloadManager.ListBox1.Items.Add(My.Computer.FileSystem.GetName(foundFile) & " downloaded on " & My.Computer.FileSystem.GetFileInfo(foundFile).CreationTime.Date & vbNewLine)
+                        Next
+                    End If
                 Catch ex As Exception
                     If MsgBox("Wave couldn't delete the old file. Would you like to open the folder where this download is located at?", MsgBoxStyle.YesNo, "Wave") = MsgBoxResult.Yes Then
                         Process.Start("explorer.exe", String.Format("/n, /e, {0}", My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Downloads"))
@@ -315,6 +322,7 @@ Module Tab
     Public Sub DownloadStarted(ByVal sender As Object, ByVal e As DownloadBeginEventArgs)
         On Error Resume Next
         AddHandler e.Info.ProgressChanged, AddressOf ProgressChanged
+        abort = False
         NewDwnCount += 1
         WaveMainForm.DownloadsBtn.Text = "Downloading (" & NewDwnCount & ")"
         DownloadManager.ListBox1.Items.Add("Currently downloading " & e.Info.FileName & " from " & e.Info.Url.Host)
@@ -332,7 +340,7 @@ Module Tab
         End Try
         If sender.ReceivedBytes = sender.TotalBytes Or sender.CanOpenDownloadedFile Or sender.IsComplete Or sender.IsActive = False Then
             For Each filep As String In DownloadManager.ListBox2.Items
-                If filep = sender.SavePath Then
+                If filep = sender.SavePath And DownloadManager.ListBox1.Items.Contains("Currently downloading " & sender.FileName & " from " & sender.Url.Host) Then
                     DownloadManager.ListBox1.Items.Remove("Currently downloading " & sender.FileName & " from " & sender.Url.Host)
                     DownloadManager.ListBox1.Items.Add(sender.FileName & " downloaded today" & vbNewLine)
                     DownloadManager.ListBox2.Items.Remove(sender.SavePath)
@@ -347,7 +355,7 @@ Module Tab
             If Not abort = True Then
                 If sender.ReceivedBytes > sender.TotalBytes Then
                     For Each filep As String In DownloadManager.ListBox2.Items
-                        If filep = sender.SavePath Then
+                        If filep = sender.SavePath And DownloadManager.ListBox1.Items.Contains("Currently downloading " & sender.FileName & " from " & sender.Url.Host) Then
                             DownloadManager.ListBox1.Items.Remove("Currently downloading " & sender.FileName & " from " & sender.Url.Host)
                             DownloadManager.ListBox1.Items.Add(sender.FileName & " downloaded today" & vbNewLine)
                             DownloadManager.ListBox2.Items.Remove(sender.SavePath)

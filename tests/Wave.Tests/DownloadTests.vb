@@ -10,6 +10,22 @@ Public Class DownloadTests
         Return Forms.DownloadManager.ListBox2.Items.Cast(Of String).ToList().FindIndex(Function(item) item.EndsWith(Path.GetFileName(file)))
     End Function
 
+    ''' <summary>
+    ''' Has the selected tab load a pipe that another process writes what the returned writer is given into, so
+    ''' that the download runs until the writer is closed; returns once the download is listed.
+    ''' </summary>
+    Private Shared Function Downloading(name As String) As StreamWriter
+        Dim pipe = Path.Combine(Path.GetTempPath(), "wave-tests", name)
+        File.Delete(pipe)
+        File.Delete(Path.Combine(Downloads, name))
+        Process.Start("mkfifo", """" & pipe & """").WaitForExit()
+        Tab.SelectedBrowser.Source = New Uri(pipe)
+        Dim writer = Process.Start(New ProcessStartInfo("tee", """" & pipe & """") With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+        writer.StandardInput.AutoFlush = True
+        Assert.True(WaitFor(Function() Forms.DownloadManager.ListBox1.Items.Contains("Currently downloading " & name & " from ")))
+        Return writer.StandardInput
+    End Function
+
     <Fact>
     Sub ADownloadIsSavedIntoDownloadsAndListedAsDownloadedTodayOnceWhateverTheTabsOpen()
         Run(Sub()
@@ -41,6 +57,15 @@ Public Class DownloadTests
                 End Try
                 Assert.True(kept)
                 Assert.Equal("Downloads", main.DownloadsBtn.Text)
+                Using unsized = Downloading("j14 unsized.zip")
+                    unsized.Write("a")
+                    WaitFor(Function() False, 0.3)
+                    unsized.Write("b")
+                End Using
+                Assert.True(WaitFor(Function() File.Exists(Path.Combine(Downloads, "j14 unsized.zip")) AndAlso New FileInfo(Path.Combine(Downloads, "j14 unsized.zip")).Length = 2))
+                WaitFor(Function() False, 0.5)
+                Assert.Single(manager.ListBox1.Items.Cast(Of String), "j14 unsized.zip downloaded today" & vbNewLine)
+                Assert.Equal("Downloads", main.DownloadsBtn.Text)
                 manager.Hide()
             End Sub)
     End Sub
@@ -65,6 +90,17 @@ Public Class DownloadTests
                 Assert.Empty(Answering("No", Sub() Raise(manager.ListBox1, "KeyUp", New KeyEventArgs(Keys.Delete))))
                 Assert.False(IO.File.Exists(file))
                 Assert.DoesNotContain(manager.ListBox1.Items.Cast(Of String), Function(item) item.StartsWith("j15 deleted.txt"))
+                Dim gone = Path.Combine(Downloads, "j15 gone.txt")
+                Dim index = Listed(gone)
+                Using running = Downloading("j15 running.zip")
+                    IO.File.Delete(gone)
+                    For Each key In {Keys.Delete, Keys.Enter}
+                        manager.ListBox1.SelectedIndex = index
+                        Assert.Single(Answering("No", Sub() Raise(manager.ListBox1, "KeyUp", New KeyEventArgs(key))))
+                        Assert.Contains("Currently downloading j15 running.zip from ", manager.ListBox1.Items.Cast(Of String))
+                    Next
+                End Using
+                Assert.True(WaitFor(Function() manager.ListBox1.Items.Contains("j15 running.zip downloaded today" & vbNewLine)))
                 manager.Hide()
             End Sub)
     End Sub
