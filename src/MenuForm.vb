@@ -11,12 +11,13 @@ Public Class MenuForm
     End Sub
 
     ''' <summary>
-    ''' Stores the home page after each key, so the last key typed is kept too; TextBox3_KeyDown
-    ''' stores it before each key. TextChanged would also fire for the designer's text when the menu
-    ''' is created, and overwrite the stored home page.
+    ''' Stores the home page whenever the user changes it, by a key or a paste, so the last key typed
+    ''' is kept too; TextBox3_KeyDown stores it before each key. The designer's text set when the menu
+    ''' is created, and the stored home page that Load puts in, leave Modified False and are not
+    ''' written back. Mono marks a paste Modified only after its TextChanged, hence ModifiedChanged.
     ''' </summary>
-    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.KeyUp
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", TextBox3.Text)
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged, TextBox3.ModifiedChanged
+        If TextBox3.Modified Then My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Homepage", TextBox3.Text)
     End Sub
 
     ''' <summary>
@@ -49,10 +50,11 @@ Public Class MenuForm
     End Sub
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
-        ' A cancelled save, a missing browser or a failed write are all skipped silently.
+        ' A cancelled save is skipped; a missing browser or a failed write is reported.
         On Error Resume Next
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, Tab.SelectedBrowser.HTML, False)
+            If Err.Number <> 0 Then MsgBox("Wave couldn't save the webpage.", , "Wave")
         End If
     End Sub
 
@@ -162,15 +164,16 @@ Public Class MenuForm
         If e.KeyCode = Keys.Delete Then
             Try
                 LinksList.Items.Remove(LinksList.SelectedItem)
-                Dim fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
-                Dim i As Integer
+                Using fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
+                    Dim i As Integer
 
-                For i = 0 To LinksList.Items.Count - 1
-                    fileWriter.WriteLine(LinksList.Items(i))
-                Next
-                fileWriter.Close()
+                    For i = 0 To LinksList.Items.Count - 1
+                        fileWriter.WriteLine(LinksList.Items(i))
+                    Next
+                    fileWriter.Close()
+                End Using
             Catch ex As Exception
-
+                MsgBox("Wave couldn't save your favorite links.", , "Wave")
             End Try
         End If
     End Sub
@@ -216,7 +219,7 @@ Public Class MenuForm
 
     Private Sub Label10_Click(sender As Object, e As EventArgs) Handles Label10.Click
         Try
-            System.Diagnostics.Process.Start(Environment.CurrentDirectory & "\installer.exe")
+            System.Diagnostics.Process.Start(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "installer.exe"))
         Catch ex As Exception
             MsgBox("Couldn't set as default" & ex.ToString)
         End Try

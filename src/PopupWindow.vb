@@ -12,10 +12,10 @@ Public Class PopupWindow
     Private Maximized As Boolean
 
     ''' <summary>
-    ''' The web controls are disposed before the form, and then Awesomium views with no control left
-    ''' are destroyed.
+    ''' Once the form has closed, the web controls are disposed before the form, and then Awesomium
+    ''' views with no control left are destroyed.
     ''' </summary>
-    Private Sub PopupWindow_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub PopupWindow_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         For Each P As Awesomium.Windows.Forms.WebControl In Controls.OfType(Of Awesomium.Windows.Forms.WebControl)()
             P.Dispose()
         Next
@@ -36,8 +36,7 @@ Public Class PopupWindow
         Next
         If TryingToDragForm Then
             ' The 2 pixel edge zones match the ones that highlight the title bar while dragging.
-            ' The checks are not exclusive, so in a corner the later side check sets the final
-            ' size and position.
+            ' The checks are exclusive, so in a corner the top one maximizes the window.
             If MousePosition.Y < 2 Then
                 ' The size before snapping is kept so that dragging away from the edge can restore
                 ' it.
@@ -49,15 +48,13 @@ Public Class PopupWindow
                 Width = My.Computer.Screen.WorkingArea.Width
                 Height = My.Computer.Screen.WorkingArea.Height
                 Maximized = True
-            End If
-            If MousePosition.X < 2 Then
+            ElseIf MousePosition.X < 2 Then
                 BeforeChangeSizeWidth = Me.Width
                 BeforeChangeSizeHeight = Me.Height
                 Location = New Point(0, 0)
                 Width = (My.Computer.Screen.WorkingArea.Width / 2)
                 Height = (My.Computer.Screen.WorkingArea.Height)
-            End If
-            If MousePosition.X > My.Computer.Screen.WorkingArea.Width - 2 Then
+            ElseIf MousePosition.X > My.Computer.Screen.WorkingArea.Width - 2 Then
                 BeforeChangeSizeWidth = Me.Width
                 BeforeChangeSizeHeight = Me.Height
                 Location = New Point(My.Computer.Screen.WorkingArea.Width / 2, 0)

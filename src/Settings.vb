@@ -19,9 +19,6 @@ Module Settings
         ' Any failing step is skipped and Load carries on. A missing his.txt, for instance, leaves
         ' the history autocomplete empty.
         On Error Resume Next
-        ' Runs on every start, before the key check, so "loc" always holds the current working
-        ' directory.
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "loc", Environment.CurrentDirectory, Microsoft.Win32.RegistryValueKind.String)
         'below, confirming data
         If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave") Is Nothing Then
             My.Computer.Registry.CurrentUser.DeleteSubKey("Midenor\Wave")
@@ -34,10 +31,9 @@ Module Settings
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "TabsFastScrollSpeed", "10", RegistryValueKind.String)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "ConfirmedEmail", "no", RegistryValueKind.String)
             My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Themes\Temp")
-            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Downloads")
-            ' The source path is relative, so it resolves against the working directory stored in
-            ' "loc" above.
-            My.Computer.FileSystem.CopyFile("temp.midenor", My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Downloads")
+            ' The source is temp.midenor in Wave's own folder, whatever the working directory.
+            My.Computer.FileSystem.CopyFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "temp.midenor"), My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
         End If
         ' Any Version other than "6", a missing one included, deletes the key and rewrites every
         ' default, dropping the user's homepage, engine and theme.
@@ -52,9 +48,12 @@ Module Settings
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "TabsFastScrollSpeed", "10", RegistryValueKind.String)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "ConfirmedEmail", "no", RegistryValueKind.String)
             My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Themes\Temp")
-            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Downloads")
-            My.Computer.FileSystem.CopyFile("temp.midenor", My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Downloads")
+            My.Computer.FileSystem.CopyFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "temp.midenor"), My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
         End If
+        ' Runs on every start, after the key checks that may delete the key, so "loc" always holds
+        ' Wave's own folder.
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "loc", AppDomain.CurrentDomain.BaseDirectory, Microsoft.Win32.RegistryValueKind.String)
 
         ' The stored name must match exactly, case included. The query text is appended to the
         ' chosen prefix.
@@ -281,6 +280,7 @@ Module Settings
             HoverColor = ColorTranslator.FromHtml(objReader.ReadLine().ToString.Replace("<HoverColor>", ""))
             TabColor = ColorTranslator.FromHtml(objReader.ReadLine().ToString.Replace("<TabColor>", ""))
             TabSelectedColor = ColorTranslator.FromHtml(objReader.ReadLine().ToString.Replace("<SelTabColor>", ""))
+            objReader.Close()
         End If
         For Each Panel As Panel In WaveMainForm.Controls.OfType(Of Panel)()
             For Each Label As Label In Panel.Controls.OfType(Of Label)()

@@ -117,6 +117,7 @@ Module Tab
             WaveMainForm.ToolStripMenuItem17.Enabled = True
             WaveMainForm.ToolStripMenuItem12.Enabled = True
             WaveMainForm.ImgToCopy = e.Info.SourceURL.ToString
+            WaveMainForm.ImgToCopyAt = sender.PointToClient(Control.MousePosition)
         Else
             WaveMainForm.ToolStripMenuItem9.Enabled = False
             WaveMainForm.ToolStripMenuItem17.Enabled = False

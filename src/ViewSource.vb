@@ -53,8 +53,8 @@ Public Class ViewSource
             button.BackColor = Titlebar.BackColor
         Next
         If TryingToDragForm Then
-            ' Snap zones are checked on release against screen coordinates. The size is saved
-            ' first so a later drag can restore it.
+            ' Snap zones are checked on release against screen coordinates, the top one first, so
+            ' a corner maximizes. The size is saved first so a later drag can restore it.
             If MousePosition.Y < 2 Then
                 BeforeChangeSizeWidth = Width
                 BeforeChangeSizeHeight = Height
@@ -66,10 +66,7 @@ Public Class ViewSource
                 Width = My.Computer.Screen.WorkingArea.Width
                 Height = My.Computer.Screen.WorkingArea.Height
                 Maximized = True
-            End If
-
-
-            If MousePosition.X < 2 Then
+            ElseIf MousePosition.X < 2 Then
                 BeforeChangeSizeWidth = Width
                 BeforeChangeSizeHeight = Height
                 Location = New Point(0, 0)
@@ -77,9 +74,7 @@ Public Class ViewSource
                 ' = 682.5 becomes 682.
                 Width = My.Computer.Screen.WorkingArea.Width / 2
                 Height = My.Computer.Screen.WorkingArea.Height
-            End If
-
-            If MousePosition.X > My.Computer.Screen.WorkingArea.Width - 2 Then
+            ElseIf MousePosition.X > My.Computer.Screen.WorkingArea.Width - 2 Then
                 BeforeChangeSizeWidth = Width
                 BeforeChangeSizeHeight = Height
                 Location = New Point(My.Computer.Screen.WorkingArea.Width / 2, 0)

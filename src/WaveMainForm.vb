@@ -14,6 +14,8 @@ Public Class WaveMainForm
     Dim TitlebarHeight As Integer
     Dim addexption As Boolean
     Public ImgToCopy As String
+    ' Where the page menu was opened over the image, in the browser's coordinates.
+    Public ImgToCopyAt As Point
     Public NewTabSlideIn As Label
     Public expandingtab As Boolean
     Dim Maximized As Boolean = False
@@ -35,8 +37,9 @@ Public Class WaveMainForm
             Test.BackColor = Titlebar.BackColor
         Next
         If TryingToDragForm Then
-            ' A release with the cursor within 2 px of the top maximizes to the working area.
-            ' Maximized is set only here and on double-click, not for the half-screen snaps.
+            ' A release with the cursor within 2 px of the top maximizes to the working area, in a
+            ' corner too. Maximized is set only here and on double-click, not for the half-screen
+            ' snaps.
             If Control.MousePosition.Y < 2 Then
                 BeforeChangeSizeWidth = Width
                 BeforeChangeSizeHeight = Height
@@ -45,19 +48,17 @@ Public Class WaveMainForm
                 BottomBorder.Enabled = False
                 Me.Size = My.Computer.Screen.WorkingArea.Size
                 Maximized = True
-            End If
-            ' Snap to the left half. Integer division by / yields a Double, which is rounded on
-            ' assignment. Example: 1920 / 2 = 960.
-            If Control.MousePosition.X < 3 Then
+            ElseIf Control.MousePosition.X < 3 Then
+                ' Snap to the left half. Integer division by / yields a Double, which is rounded on
+                ' assignment. Example: 1920 / 2 = 960.
                 BeforeChangeSizeWidth = Width
                 BeforeChangeSizeHeight = Height
                 Me.Location = New Point(0, 0)
                 Me.Width = My.Computer.Screen.WorkingArea.Width / 2
                 Me.Height = My.Computer.Screen.WorkingArea.Height
-            End If
-            ' The right snap zone is the last 4 pixels of the screen bounds (not the working
-            ' area). Example: width 1920 gives X 1916 to 1919.
-            If Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 4 Or Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 3 Or Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 2 Or Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 1 Then
+            ElseIf Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 4 Or Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 3 Or Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 2 Or Control.MousePosition.X = My.Computer.Screen.Bounds.Width - 1 Then
+                ' The right snap zone is the last 4 pixels of the screen bounds (not the working
+                ' area). Example: width 1920 gives X 1916 to 1919.
                 BeforeChangeSizeWidth = Width
                 BeforeChangeSizeHeight = Height
                 Me.Location = New Point(My.Computer.Screen.WorkingArea.Width / 2, 0)
@@ -174,17 +175,17 @@ Public Class WaveMainForm
         If TabsPanel.Controls.Count > 3 Then
             Dim numoftabs As String
             ' Later blocks overwrite earlier ones, so the last block whose test matches sets the
-            ' text.
+            ' text: 69 tabs skip the block for 35 or more, and fewer than 25 get the plain count.
             If (TabsPanel.Controls.Count - 1) / 2 >= 25 Then
                 numoftabs = "You have, umm, hold on, wow" & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened."
             End If
             If (TabsPanel.Controls.Count - 1) / 2 = 69 Then
                 numoftabs = "You have *censored* tabs opened."
             End If
-            If (TabsPanel.Controls.Count - 1) / 2 >= 35 Then
+            If (TabsPanel.Controls.Count - 1) / 2 >= 35 And (TabsPanel.Controls.Count - 1) / 2 <> 69 Then
                 numoftabs = "You must be a really busy or bored to have " & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened!!!"
             End If
-            If (TabsPanel.Controls.Count - 1) / 2 < 35 Then
+            If (TabsPanel.Controls.Count - 1) / 2 < 25 Then
                 numoftabs = "You have " & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened"
             End If
 
@@ -225,15 +226,17 @@ Public Class WaveMainForm
         End Try
         If Not addexption Then
             ' A second process named "Wave" means another window is running. This instance writes
-            ' its first argument to tabtoopen, sets alreadyrunning to "yes" for the running
-            ' window's BackgroundWorker to pick up, then disposes itself.
+            ' its first argument to tabtoopen, then sets alreadyrunning to "yes" for the running
+            ' window's BackgroundWorker to pick up, disposes itself and stops loading. Without an
+            ' argument nothing is handed over, and it goes on as a window of its own.
             Dim AllW As Process() = Process.GetProcessesByName("Wave")
             If AllW.Count > 1 Then
                 Try
-                    My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "alreadyrunning", "yes", Microsoft.Win32.RegistryValueKind.String)
                     My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "tabtoopen", My.Application.CommandLineArgs(0).ToString(), Microsoft.Win32.RegistryValueKind.String)
+                    My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "alreadyrunning", "yes", Microsoft.Win32.RegistryValueKind.String)
                     Splash.Hide()
                     Me.Dispose()
+                    Exit Sub
                 Catch ex As Exception
                 End Try
             Else
@@ -315,9 +318,8 @@ Public Class WaveMainForm
 #End Region
     Private Sub ToolStripMenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem18.Click
         Clipboard.SetText(URL.SelectedText)
-        ' Replace removes every occurrence of the selected text, not only the selection. It throws
-        ' when nothing is selected.
-        URL.Text = URL.Text.Replace(URL.SelectedText, "")
+        ' Only the selection is removed, wherever else its text appears.
+        URL.SelectedText = ""
     End Sub
 
     Private Sub ToolStripMenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem19.Click
@@ -326,9 +328,9 @@ Public Class WaveMainForm
 
     Private Sub ToolStripMenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem20.Click
         Try
-            ' With an empty selection Replace throws, so the Catch falls back to a simulated
-            ' Ctrl+V into the focused box.
-            URL.Text = URL.Text.Replace(URL.SelectedText, Clipboard.GetText)
+            ' The clipboard's text replaces the selection, or goes in at the caret. Should that fail,
+            ' the Catch falls back to a simulated Ctrl+V into the focused box.
+            URL.SelectedText = Clipboard.GetText
         Catch ex As Exception
             SendKeys.Send("^V")
         End Try
@@ -405,12 +407,12 @@ Public Class WaveMainForm
 
     Private Sub ToolStripMenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem17.Click
         On Error Resume Next
-        Tab.SelectedBrowser.CopyImageAt(MousePosition.X, MousePosition.Y)
+        Tab.SelectedBrowser.CopyImageAt(ImgToCopyAt.X, ImgToCopyAt.Y)
     End Sub
 
     Private Sub ToolStripMenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem12.Click
         On Error Resume Next
-        Tab.SelectedBrowser.SaveImageAt(MousePosition.X, MousePosition.Y)
+        Tab.SelectedBrowser.SaveImageAt(ImgToCopyAt.X, ImgToCopyAt.Y)
     End Sub
 
     Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
@@ -560,7 +562,7 @@ Public Class WaveMainForm
                 ' to history even when the entry is already present.
                 My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt", vbNewLine & URL.Text, True)
                 URL.AutoCompleteCustomSource.Add(URL.Text)
-                Tab.SelectedBrowser.Source = New Uri(SearchEngine & (URL.Text))
+                Tab.SelectedBrowser.Source = New Uri(SearchEngine & Uri.EscapeDataString(URL.Text))
             End If
         End If
     End Sub
@@ -713,7 +715,7 @@ Public Class WaveMainForm
     Dim DoneSliding As Boolean
 
     Private Sub SearchForToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchForToolStripMenuItem.Click
-        Tab.Open(SearchEngine & SrchText, False, True)
+        Tab.Open(SearchEngine & Uri.EscapeDataString(SrchText), False, True)
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
@@ -723,8 +725,9 @@ Public Class WaveMainForm
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Runs on a worker thread. The link is passed to the UI through ReportProgress because
         ' Tab.Open touches controls. Resetting the flag to "no" makes each handoff open once.
-        If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("alreadyrunning") = "yes" Then
-            urlto = My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("tabtoopen")
+        ' GetValue opens the key and closes it again on each pass.
+        If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Midenor\Wave", "alreadyrunning", Nothing) = "yes" Then
+            urlto = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Midenor\Wave", "tabtoopen", Nothing)
             opentab = True
             BackgroundWorker1.ReportProgress(1)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "alreadyrunning", "no", Microsoft.Win32.RegistryValueKind.String)
@@ -777,7 +780,8 @@ Public Class WaveMainForm
     End Sub
 
     Private Sub Titlebar_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Titlebar.DragEnter
-        e.Effect = DragDropEffects.Copy
+        ' Only files are taken, as the drop opens each one in a tab.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
     End Sub
 
     Private Sub Titlebar_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Titlebar.DragDrop

@@ -295,10 +295,9 @@ Namespace Windows.Forms
             Return Address(MatchAt(index, pattern))
         End Function
 
-        ' Wave passes the screen point where its menu item was clicked, so the image of the last
-        ' right-click stands in when no image lies under that point.
+        ' The image at a point in the control's coordinates, else Nothing.
         Private Function ImageAt(x As Integer, y As Integer) As Uri
-            Return If(AddressAt(View.GetCharIndexFromPosition(View.PointToClient(New Point(x, y))), ImagePattern), LastImage)
+            Return AddressAt(View.GetCharIndexFromPosition(View.PointToClient(PointToScreen(New Point(x, y)))), ImagePattern)
         End Function
 
         Private Sub View_MouseUp(sender As Object, e As MouseEventArgs) Handles View.MouseUp

@@ -109,6 +109,10 @@ Public Class BrowsingTests
                 End Using
                 PointAt(browser, "picture.png", MouseButtons.Right)
                 main.ContextMenuStrip1.Close()
+                Cursor.Position = Point.Empty
+                Clipboard.SetText("no image")
+                main.ToolStripMenuItem17.PerformClick()
+                Assert.True(Clipboard.ContainsImage())
                 main.ToolStripMenuItem9.PerformClick()
                 Assert.Equal(picture.ToString, Loaded(Tab.SelectedBrowser).Title)
                 Assert.False(File.Exists(Path.Combine(Downloads, "picture.png")))

@@ -11,12 +11,13 @@ Public Class MenuTests
                 Using created As New MenuForm
                 End Using
                 Assert.Equal(home, Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Homepage"))
+                Dim pasted = New Uri(Page("j16 pasted.html", "<title>Pasted home</title>")).ToString
+                Clipboard.SetText(pasted)
+                menu.TextBox3.SelectAll()
+                menu.TextBox3.Paste()
+                Assert.Equal(pasted, Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Homepage"))
                 menu.TextBox3.Text = ""
-                For Each typed In home
-                    Raise(menu.TextBox3, "KeyDown", New KeyEventArgs(Keys.A))
-                    menu.TextBox3.AppendText(typed)
-                    Raise(menu.TextBox3, "KeyUp", New KeyEventArgs(Keys.A))
-                Next
+                Type(menu.TextBox3, home)
                 Assert.Equal(home, Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Homepage"))
                 Raise(Forms.WaveMainForm.AddTab, "Click", EventArgs.Empty)
                 Assert.Equal("Home", Loaded(Tab.SelectedBrowser).Title)

@@ -9,8 +9,15 @@ Public Class StartTests
                 Assert.Equal("6", key.GetValue("Version"))
                 Assert.True(File.Exists(Documents & "/Themes/theme.Default Theme By Midenor.shaniotheme"))
                 Assert.True(File.Exists(Documents & "/Themes/Temp/temp.midenor"))
+                Assert.True(DownloadsAtStart)
                 Assert.Equal(Settings.WindowColor, Forms.WaveMainForm.Titlebar.BackColor)
                 Assert.Equal(Settings.TabSelectedColor, Forms.WaveMainForm.Toolbar.BackColor)
+                Dim theme = Path.GetFileName(CStr(key.GetValue("Theme")).Replace("\", "/"))
+                ' After a collection, none comes to close a file that UpdateTheme would leave open.
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+                Settings.UpdateTheme()
+                Assert.DoesNotContain(OpenFiles(), Function(open) open.EndsWith(theme, StringComparison.OrdinalIgnoreCase))
             End Sub)
     End Sub
 
@@ -25,7 +32,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub DoubleClickOnTheTitlebarRestoresAndMaximizesTheWindow()
+    Sub DoubleClickOnTheTitlebarRestoresAndMaximizesTheWindowAndDroppedFilesOpenInTabs()
         Run(Sub()
                 Dim main = Forms.WaveMainForm
                 Dim working = Screen.PrimaryScreen.WorkingArea.Size
@@ -34,6 +41,15 @@ Public Class StartTests
                 Raise(main.Titlebar, "DoubleClick", EventArgs.Empty)
                 Assert.Equal(working, main.Size)
                 Assert.Equal(Point.Empty, main.Location)
+                Dim text As New DragEventArgs(New DataObject(DataFormats.Text, "http://midenor.example/wave"), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+                Raise(main.Titlebar, "DragEnter", text)
+                Assert.Equal(DragDropEffects.None, text.Effect)
+                Dim dropped = Page("j3.html", "<title>Dropped</title>")
+                Dim files As New DragEventArgs(New DataObject(DataFormats.FileDrop, {dropped}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+                Raise(main.Titlebar, "DragEnter", files)
+                Raise(main.Titlebar, "DragDrop", files)
+                Assert.Equal(DragDropEffects.Copy, files.Effect)
+                Assert.Equal("Dropped", Loaded(Tab.SelectedBrowser).Title)
             End Sub)
     End Sub
 

@@ -2,6 +2,7 @@ Imports System.Collections.Concurrent
 Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
+Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports Awesomium.Windows.Forms
 
@@ -27,6 +28,8 @@ Friend Module Ui
     Private Started As Boolean
     ''' <summary>What Wave showed as dialogs while it started.</summary>
     Friend StartDialogs As New List(Of String)
+    ''' <summary>Whether the Downloads folder was there once Wave had started.</summary>
+    Friend DownloadsAtStart As Boolean
 
     ''' <summary>Wave's default form instances, which belong to the thread that asks for them.</summary>
     Friend ReadOnly Property Forms As Global.Wave.My.MyProject.MyForms
@@ -73,6 +76,7 @@ Friend Module Ui
         File.WriteAllText(update, "yes")
         Try
             StartDialogs = Answering("OK", Sub() Forms.WaveMainForm.Show())
+            DownloadsAtStart = Directory.Exists(Downloads)
         Finally
             File.WriteAllText(update, "no")
         End Try
@@ -159,10 +163,36 @@ Friend Module Ui
         Return browser.Controls.OfType(Of TextBox)().Single()
     End Function
 
-    ''' <summary>Raises a mouse event (MouseUp or MouseDoubleClick) in browser's view over text.</summary>
+    ''' <summary>Puts the pointer over text in browser's view and raises a mouse event (MouseUp or MouseDoubleClick) there.</summary>
     Sub PointAt(browser As WebControl, text As String, button As MouseButtons, Optional name As String = "MouseUp")
         Dim box = View(browser)
-        Dim at = box.GetPositionFromCharIndex(box.Text.IndexOf(text) + 1)
-        Raise(box, name, New MouseEventArgs(button, If(name = "MouseUp", 1, 2), at.X + 1, at.Y + 2, 0))
+        Dim at = box.GetPositionFromCharIndex(box.Text.IndexOf(text) + 1) + New Size(1, 2)
+        Cursor.Position = box.PointToScreen(at)
+        Raise(box, name, New MouseEventArgs(button, If(name = "MouseUp", 1, 2), at.X, at.Y, 0))
     End Sub
+
+    ''' <summary>Types text into box key by key, as the user does: key down, the character, key up.</summary>
+    Sub Type(box As TextBox, text As String)
+        For Each key In text
+            Raise(box, "KeyDown", New KeyEventArgs(Keys.A))
+            GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+            Raise(box, "KeyUp", New KeyEventArgs(Keys.A))
+            WaitFor(Function() False, 0.02)
+        Next
+    End Sub
+
+    <DllImport("libc")>
+    Private Function readlink(path As String, buffer As Byte(), size As IntPtr) As IntPtr
+    End Function
+
+    ''' <summary>What the process holds open: the target of each of its file descriptors.</summary>
+    Function OpenFiles() As List(Of String)
+        Dim targets As New List(Of String)
+        For Each descriptor In Directory.GetFiles("/proc/self/fd")
+            Dim buffer(4095) As Byte
+            Dim length = readlink(descriptor, buffer, New IntPtr(buffer.Length)).ToInt32()
+            If length > 0 Then targets.Add(Text.Encoding.UTF8.GetString(buffer, 0, length))
+        Next
+        Return targets
+    End Function
 End Module
