@@ -40,6 +40,10 @@ Public Class ThemesForm
     Dim AlreadyUploading As Boolean
     ' TextBox2's text, kept on the UI thread for the upload worker to read.
     Dim TypedCode As String = ""
+    ' The e-mail address, display name and theme name of the upload, kept when it starts.
+    Dim UploadEmail As String
+    Dim UploadName As String
+    Dim UploadThemeName As String
 
     Dim HideItems As New List(Of String)
 
@@ -92,11 +96,11 @@ Public Class ThemesForm
         OpenTheme = True
     End Sub
 
-    Sub PreHover(ByVal sender As Label, ByVal e As EventArgs)
+    Sub PreHover(ByVal sender As Object, ByVal e As EventArgs)
         sender.ForeColor = Prea
     End Sub
 
-    Sub PreLeave(ByVal sender As Label, ByVal e As EventArgs)
+    Sub PreLeave(ByVal sender As Object, ByVal e As EventArgs)
         Try
             sender.ForeColor = PreTxt
         Catch ex As Exception
@@ -136,9 +140,9 @@ Public Class ThemesForm
                 Dim CurLine = Rdr.ReadLine
                 If CurLine.Contains(ListBox1.SelectedItem.ToString) Then
                     cThemeDirectory = foundFile
-                    Rdr.Close()
-                    Rdr.Dispose()
                 End If
+                Rdr.Close()
+                Rdr.Dispose()
             Next
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Theme", cThemeDirectory)
             Dim strValue As String = My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Theme")
@@ -280,6 +284,9 @@ Public Class ThemesForm
             Button1.Enabled = False
 
             Cancel = False
+            UploadEmail = EmailBox.Text
+            UploadName = DispName.Text
+            UploadThemeName = ThemeNameLabel.Text
             UploadTheme.RunWorkerAsync()
         End If
 
@@ -292,6 +299,7 @@ Public Class ThemesForm
         request.Method = System.Net.WebRequestMethods.Ftp.GetFileSize
         Try
             Dim response As System.Net.FtpWebResponse = request.GetResponse()
+            response.Close()
         Catch ex As System.Net.WebException
             Dim response As System.Net.FtpWebResponse = ex.Response
             If _
@@ -303,15 +311,22 @@ Public Class ThemesForm
         Return True
     End Function
 
+    ''' <summary>
+    ''' MsgBox for the workers: the box is shown on the UI thread, and the worker waits for the answer.
+    ''' </summary>
+    Private Function UiMsgBox(Prompt As Object, Optional Buttons As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional Title As Object = Nothing) As MsgBoxResult
+        Return Me.Invoke(New Func(Of MsgBoxResult)(Function() MsgBox(Prompt, Buttons, Title)))
+    End Function
+
 
     Private Sub UploadTheme_DoWork(sender As Object, e As DoWorkEventArgs) Handles UploadTheme.DoWork
 
         Dim CurThemeLocation As String = My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Theme")
         ThemeLocation = CurThemeLocation
         Dim FileWithoutDirectory As String = My.Computer.FileSystem.GetName(CurThemeLocation)
-        If CheckIfFtpFileExists("ftp://themes.example/themes/" & FileWithoutDirectory.Replace("You", DispName.Text)) = False Then
-            If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("ConfirmedEmail") = "no" Or My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("ConfirmedEmail") <> EmailBox.Text.ToLower Then
-                Dim ConfText As Boolean = MsgBox("We need to confirm your email, we are going to send a confirmation code to your email. If your email is confirmed, we will save it for next time so you don't have to confirm your email again. Send email to " & EmailBox.Text & "?", MsgBoxStyle.YesNo, "Wave - First time confirm email.") = MsgBoxResult.Yes
+        If CheckIfFtpFileExists("ftp://themes.example/themes/" & FileWithoutDirectory.Replace("You", UploadName)) = False Then
+            If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("ConfirmedEmail") = "no" Or My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("ConfirmedEmail") <> UploadEmail.ToLower Then
+                Dim ConfText As Boolean = UiMsgBox("We need to confirm your email, we are going to send a confirmation code to your email. If your email is confirmed, we will save it for next time so you don't have to confirm your email again. Send email to " & UploadEmail & "?", MsgBoxStyle.YesNo, "Wave - First time confirm email.") = MsgBoxResult.Yes
                 If ConfText = True Then
                     ' Characters to use within the confirmation code'
                     Dim Symbols As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
@@ -346,16 +361,16 @@ Public Class ThemesForm
 
                         mail = New System.Net.Mail.MailMessage()
                         mail.From = New System.Net.Mail.MailAddress("noreply@themes.example")
-                        mail.To.Add(EmailBox.Text)
+                        mail.To.Add(UploadEmail)
                         mail.Subject = "Wave - Theme upload confirmation - Midenor"
                         mail.IsBodyHtml = False
-                        mail.Body = DispName.Text & ", Your confirmation number to upload the theme " & ThemeNameLabel.Text & " is: " & SecCode
+                        mail.Body = UploadName & ", Your confirmation number to upload the theme " & UploadThemeName & " is: " & SecCode
                         SmtpServer.Send(mail)
                         ShowConf = True
                         StatusTextUpload = "Email sent! Please check your inbox or spam for the confirmation email and type it in the confirmation box."
                         UploadTheme.ReportProgress(1)
                     Catch ex As Exception
-                        MsgBox("Failed to send confirmation email. Error code: " & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Wave - Failed")
+                        UiMsgBox("Failed to send confirmation email. Error code: " & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Wave - Failed")
                         Cancel = True
                         Me.UploadTheme.ReportProgress(1)
                         Me.UploadTheme.CancelAsync()
@@ -364,6 +379,7 @@ Public Class ThemesForm
                     Cancel = True
                     Me.UploadTheme.ReportProgress(1)
                     Me.UploadTheme.CancelAsync()
+                    Exit Sub
                 End If
 
                 Do Until TypedCode = SecCode
@@ -381,30 +397,31 @@ Public Class ThemesForm
                     ' A pause between turns, so the progress reports leave the UI thread time for the user.
                     Threading.Thread.Sleep(100)
                 Loop
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "ConfirmedEmail", EmailBox.Text.ToLower, Microsoft.Win32.RegistryValueKind.String)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "ConfirmedEmail", UploadEmail.ToLower, Microsoft.Win32.RegistryValueKind.String)
 
                 Try
                     StatusTextUpload = "Uploading"
                     UploadTheme.ReportProgress(1)
                     Dim RemFileLoc As String = CurThemeLocation
                     Dim OldFileName As String = My.Computer.FileSystem.GetName(RemFileLoc)
-                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & OldFileName.Replace("You", DispName.Text)), System.Net.FtpWebRequest)
+                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & OldFileName.Replace("You", UploadName)), System.Net.FtpWebRequest)
                     ftpRequest.Credentials = New System.Net.NetworkCredential("FTP_USER", "FTP_PASSWORD")
                     ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile
-                    Dim FtpStream As System.IO.Stream = ftpRequest.GetRequestStream()
-                    My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor") Then My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
                     My.Computer.FileSystem.CopyFile(RemFileLoc, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
-                    My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor", My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor").Replace("You", DispName.Text), False)
+                    My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor", My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor").Replace("You", UploadName), False)
                     Dim fileReader = IO.File.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    ' The request stream is opened once the file steps are done, so none of them leaves it open.
+                    Dim FtpStream As System.IO.Stream = ftpRequest.GetRequestStream()
                     FtpStream.Write(fileReader, 0, fileReader.Length)
 
                     FtpStream.Close()
                     FtpStream.Dispose()
-                    MsgBox("Upload successful! Refresh the Themes tab.", MsgBoxStyle.OkOnly, "Wave - Yay!")
+                    UiMsgBox("Upload successful! Refresh the Themes tab.", MsgBoxStyle.OkOnly, "Wave - Yay!")
                     Cancel = True
                     Me.UploadTheme.ReportProgress(1)
                 Catch ex As Exception
-                    MsgBox("Failed to upload to server. Error code:" & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Wave")
+                    UiMsgBox("Failed to upload to server. Error code:" & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Wave")
                     Cancel = True
                     Me.UploadTheme.ReportProgress(1)
                     Me.UploadTheme.CancelAsync()
@@ -415,30 +432,31 @@ Public Class ThemesForm
                     UploadTheme.ReportProgress(1)
                     Dim RemFileLoc As String = CurThemeLocation
                     Dim OldFileName As String = My.Computer.FileSystem.GetName(RemFileLoc)
-                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & OldFileName.Replace("You", DispName.Text)), System.Net.FtpWebRequest)
+                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & OldFileName.Replace("You", UploadName)), System.Net.FtpWebRequest)
                     ftpRequest.Credentials = New System.Net.NetworkCredential("FTP_USER", "FTP_PASSWORD")
                     ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile
-                    Dim FtpStream As System.IO.Stream = ftpRequest.GetRequestStream()
-                    My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor") Then My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
                     My.Computer.FileSystem.CopyFile(RemFileLoc, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
-                    My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor", My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor").Replace("You", DispName.Text), False)
+                    My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor", My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor").Replace("You", UploadName), False)
                     Dim fileReader = IO.File.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    ' The request stream is opened once the file steps are done, so none of them leaves it open.
+                    Dim FtpStream As System.IO.Stream = ftpRequest.GetRequestStream()
                     FtpStream.Write(fileReader, 0, fileReader.Length)
 
                     FtpStream.Close()
                     FtpStream.Dispose()
-                    MsgBox("Upload successful! Refresh the Themes tab.", MsgBoxStyle.OkOnly, "Wave - Yay!")
+                    UiMsgBox("Upload successful! Refresh the Themes tab.", MsgBoxStyle.OkOnly, "Wave - Yay!")
                     Cancel = True
                     Me.UploadTheme.ReportProgress(1)
                 Catch ex As Exception
-                    MsgBox("Failed to upload to server. Error code:" & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Wave")
+                    UiMsgBox("Failed to upload to server. Error code:" & vbNewLine & ex.Message, MsgBoxStyle.OkOnly, "Wave")
                     Cancel = True
                     Me.UploadTheme.ReportProgress(1)
                     Me.UploadTheme.CancelAsync()
                 End Try
             End If
         Else
-            MsgBox("That theme with that same display name already exists. You could try changing the theme name or use a different email.", MsgBoxStyle.OkOnly, "Wave - Theme Upload")
+            UiMsgBox("That theme with that same display name already exists. You could try changing the theme name or use a different email.", MsgBoxStyle.OkOnly, "Wave - Theme Upload")
             Cancel = True
             Me.UploadTheme.ReportProgress(1)
             Me.UploadTheme.CancelAsync()
@@ -500,6 +518,7 @@ Public Class ThemesForm
 
                 Dim line As String = sr.ReadLine()
                 Do While line IsNot Nothing
+                    If LoadThemes.CancellationPending Then Exit Do
 
                     If line.Contains("shaniotheme") Then
                         Status = "Downloading " & newnumber & " new themes"
@@ -517,6 +536,7 @@ Public Class ThemesForm
                 Loop
                 Dim FileWithoutDirectory As String
                 For Each FileName As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes")
+                    If LoadThemes.CancellationPending Then Exit For
                     FileWithoutDirectory = My.Computer.FileSystem.GetName(FileName)
                     If CheckIfFtpFileExists("ftp://themes.example/themes/" & FileWithoutDirectory) = False And Not FileWithoutDirectory.Contains("by You") Then
                         Try
@@ -533,7 +553,7 @@ Public Class ThemesForm
                 Status = ""
                 LoadThemes.ReportProgress(1)
             Catch ex As Exception
-                MsgBox("Failed to load themes. Error code:" & vbNewLine & ex.Message)
+                UiMsgBox("Failed to load themes. Error code:" & vbNewLine & ex.Message)
             End Try
         Else
             Status = "Not connected to a network"
@@ -611,7 +631,10 @@ Public Class ThemesForm
     Private Sub HoverColorPreview_BackColorChanged(sender As Object, e As EventArgs) Handles HoverColorPreview.BackColorChanged
         Prea = HoverColorPreview.BackColor
         For Each lbl As Label In Panel15.Controls
+            ' Taken off first, so each label keeps one of each handler.
+            RemoveHandler lbl.MouseEnter, AddressOf PreHover
             AddHandler lbl.MouseEnter, AddressOf PreHover
+            RemoveHandler lbl.MouseLeave, AddressOf PreLeave
             AddHandler lbl.MouseLeave, AddressOf PreLeave
         Next
     End Sub

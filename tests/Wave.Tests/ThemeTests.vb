@@ -143,16 +143,6 @@ Public Class ThemeTests
         Return Regex.Match(File.ReadAllText(Directory.GetFiles(mail).Except(before).Single()), "is: ([A-Z0-9]{12})").Groups(1).Value
     End Function
 
-    ''' <summary>Types text into box key by key, as the user does.</summary>
-    Private Shared Sub Type(box As TextBox, text As String)
-        For Each key In text
-            Raise(box, "KeyDown", New KeyEventArgs(Keys.A))
-            box.AppendText(key)
-            Raise(box, "KeyUp", New KeyEventArgs(Keys.A))
-            WaitFor(Function() False, 0.02)
-        Next
-    End Sub
-
     ''' <summary>Types the code that was mailed and returns what Wave said until the upload ended.</summary>
     Private Shared Function Confirmed(code As String) As List(Of String)
         Return Answering("OK", Sub()
@@ -169,11 +159,20 @@ Public Class ThemeTests
                 themes.EmailBox.Text = "not an address"
                 Assert.Equal({"Your email address is not valid, please check it."}, Answering("OK", Sub() Raise(themes.Button1, "Click", EventArgs.Empty)))
                 Dim served = Path.Combine(Stubs, "www/themes/theme." & name & " by tester.shaniotheme")
+                Dim declined = Path.Combine(Stubs, "www/themes/theme." & name & " by decliner.shaniotheme")
+                File.Delete(Documents & "/Themes/Temp/temp.midenor")
                 Try
                     Assert.StartsWith("Upload successful!", Confirmed(Mailed("tester@example.org")).Single())
                     Assert.Equal(name & " by tester", File.ReadAllLines(served)(0))
+                    themes.EmailBox.Text = "decliner@example.org"
+                    Assert.StartsWith("We need to confirm your email", Answering("No", Sub()
+                                                                                         Raise(themes.Button1, "Click", EventArgs.Empty)
+                                                                                         Assert.True(WaitFor(Function() Not themes.UploadTheme.IsBusy, 30))
+                                                                                     End Sub).Single())
+                    Assert.False(File.Exists(declined))
                 Finally
                     File.Delete(served)
+                    File.Delete(declined)
                     themes.Hide()
                 End Try
             End Sub)

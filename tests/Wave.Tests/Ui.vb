@@ -86,7 +86,7 @@ Friend Module Ui
     ''' <summary>
     ''' Runs steps while each dialog that opens is answered: a message box by its button whose text is answer
     ''' (else its first), a file dialog by choosing the file answer, any other dialog by closing it. Returns what
-    ''' they said.
+    ''' they said, marked where a dialog was not on the UI thread.
     ''' </summary>
     Function Answering(answer As String, steps As Action) As List(Of String)
         Dim texts As New List(Of String)
@@ -97,7 +97,7 @@ Friend Module Ui
                                              Dim message = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                              Dim buttons = dialog.Controls.OfType(Of Button)()
                                              Dim accept = buttons.FirstOrDefault(Function(button) button.Text = "Open" OrElse button.Text = "Save")
-                                             texts.Add(If(message Is Nothing, dialog.Text, CStr(message?.GetValue(dialog))))
+                                             texts.Add(If(dialog.InvokeRequired, "(off the UI thread) ", "") & If(message Is Nothing, dialog.Text, CStr(message?.GetValue(dialog))))
                                              If message IsNot Nothing Then
                                                  Dim choice = If(buttons.FirstOrDefault(Function(button) button.Text = answer), buttons.First())
                                                  choice.PerformClick()
