@@ -93,13 +93,18 @@ Public Class MenuForm
         LinksList.Items.Remove(LinksList.SelectedItem)
         ' The StreamWriter overwrites, so the favourites file is rewritten as the whole remaining
         ' list, one link per line in list order.
-        Dim fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
-            Dim i As Integer
+        Try
+            Using fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
+                Dim i As Integer
 
-            For i = 0 To LinksList.Items.Count - 1
-                fileWriter.WriteLine(LinksList.Items(i))
-            Next
-            fileWriter.Close()
+                For i = 0 To LinksList.Items.Count - 1
+                    fileWriter.WriteLine(LinksList.Items(i))
+                Next
+                fileWriter.Close()
+            End Using
+        Catch ex As Exception
+            MsgBox("Wave couldn't save your favorite links.", , "Wave")
+        End Try
     End Sub
 
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
