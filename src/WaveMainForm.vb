@@ -12,7 +12,7 @@ Public Class WaveMainForm
     Public RightClickTab As Label
     Dim borderwidth As Integer
     Dim TitlebarHeight As Integer
-    Dim addexption As Boolean
+    Dim StartedWithOpen As Boolean
     Public ImgToCopy As String
     ' Where the page menu was opened over the image, in the browser's coordinates.
     Public ImgToCopyAt As Point
@@ -33,8 +33,8 @@ Public Class WaveMainForm
         Titlebar.BackColor = WindowColor
         ' The titlebar labels must match the titlebar colour, or the snap highlight would show
         ' around them.
-        For Each Test As Label In (From ctrl As Control In Titlebar.Controls Where TypeOf ctrl Is Label)
-            Test.BackColor = Titlebar.BackColor
+        For Each TitlebarLabel As Label In (From ctrl As Control In Titlebar.Controls Where TypeOf ctrl Is Label)
+            TitlebarLabel.BackColor = Titlebar.BackColor
         Next
         If TryingToDragForm Then
             ' A release with the cursor within 2 px of the top maximizes to the working area, in a
@@ -173,23 +173,23 @@ Public Class WaveMainForm
         ' is the tab count. Example: 7 controls is 3 tabs. Count > 3 means more than one tab is
         ' open.
         If TabsPanel.Controls.Count > 3 Then
-            Dim numoftabs As String
+            Dim TabsMessage As String
             ' Later blocks overwrite earlier ones, so the last block whose test matches sets the
             ' text: 69 tabs skip the block for 35 or more, and fewer than 25 get the plain count.
             If (TabsPanel.Controls.Count - 1) / 2 >= 25 Then
-                numoftabs = "You have, umm, hold on, wow" & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened."
+                TabsMessage = "You have, umm, hold on, wow" & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened."
             End If
             If (TabsPanel.Controls.Count - 1) / 2 = 69 Then
-                numoftabs = "You have *censored* tabs opened."
+                TabsMessage = "You have *censored* tabs opened."
             End If
             If (TabsPanel.Controls.Count - 1) / 2 >= 35 And (TabsPanel.Controls.Count - 1) / 2 <> 69 Then
-                numoftabs = "You must be a really busy or bored to have " & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened!!!"
+                TabsMessage = "You must be a really busy or bored to have " & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened!!!"
             End If
             If (TabsPanel.Controls.Count - 1) / 2 < 25 Then
-                numoftabs = "You have " & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened"
+                TabsMessage = "You have " & (TabsPanel.Controls.Count - 1) / 2 & " tabs opened"
             End If
 
-            If MsgBox(numoftabs & " Close tabs and exit Wave?", MsgBoxStyle.YesNo, "Wave") = MsgBoxResult.Yes Then
+            If MsgBox(TabsMessage & " Close tabs and exit Wave?", MsgBoxStyle.YesNo, "Wave") = MsgBoxResult.Yes Then
                 Me.Close()
             End If
         Else
@@ -206,13 +206,13 @@ Public Class WaveMainForm
     Private Sub WaveMainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' CommandLineArgs(0) throws when there are no arguments, and the Catch leaves
-            ' addexption False. True means this instance was started with "-open" and must skip
-            ' the single-instance handoff.
+            ' StartedWithOpen False. True means this instance was started with "-open" and must
+            ' skip the single-instance handoff.
             If My.Application.CommandLineArgs(0).Contains("-open") Then
-                addexption = True
+                StartedWithOpen = True
             End If
         Catch ex As Exception
-            addexption = False
+            StartedWithOpen = False
         End Try
         Try
             ' If the key itself is absent, OpenSubKey returns Nothing and the Catch swallows the
@@ -224,7 +224,7 @@ Public Class WaveMainForm
         Catch ex As Exception
 
         End Try
-        If Not addexption Then
+        If Not StartedWithOpen Then
             ' A second process named "Wave" means another window is running. This instance writes
             ' its first argument to tabtoopen, then sets alreadyrunning to "yes" for the running
             ' window's BackgroundWorker to pick up, disposes itself and stops loading. Without an
@@ -272,8 +272,8 @@ Public Class WaveMainForm
             ' Only the exact reply "yes" shows the update dialog. Any network or parse failure is
             ' swallowed, so startup continues offline. ShowDialog blocks Load until the dialog
             ' closes.
-            Dim dataz As String = wb.DownloadString("http://midenor.example/wave/wave6update/update.txt")
-            If dataz = "yes" Then
+            Dim UpdateAnswer As String = wb.DownloadString("http://midenor.example/wave/wave6update/update.txt")
+            If UpdateAnswer = "yes" Then
                 My.Forms.Update.TopMost = True
                 My.Forms.Update.ShowDialog()
             End If
@@ -308,8 +308,8 @@ Public Class WaveMainForm
 
     End Sub
     Private Sub Titlebar_BackColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Titlebar.BackColorChanged
-        For Each Test As Label In (From ctrl As Control In Titlebar.Controls Where TypeOf ctrl Is Label)
-            Test.BackColor = Titlebar.BackColor
+        For Each TitlebarLabel As Label In (From ctrl As Control In Titlebar.Controls Where TypeOf ctrl Is Label)
+            TitlebarLabel.BackColor = Titlebar.BackColor
         Next
     End Sub
 #End Region
@@ -356,10 +356,10 @@ Public Class WaveMainForm
     Private Sub ToolStripMenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem13.Click
         Dim source As New ViewSource
         source.RichTextBox1.Text = Tab.SelectedBrowser.HTML
-        For Each test As Label In (From ctrl As Control In source.Titlebar.Controls Where TypeOf ctrl Is Label)
+        For Each TitlebarLabel As Label In (From ctrl As Control In source.Titlebar.Controls Where TypeOf ctrl Is Label)
             ' The source window's titlebar labels get the same hover colours as the main titlebar.
-            AddHandler test.MouseEnter, AddressOf Settings.LabelEnterColor
-            AddHandler test.MouseLeave, AddressOf Settings.LabelLeaveColor
+            AddHandler TitlebarLabel.MouseEnter, AddressOf Settings.LabelEnterColor
+            AddHandler TitlebarLabel.MouseLeave, AddressOf Settings.LabelLeaveColor
         Next
         source.Show()
         Settings.UpdateTheme(False)
@@ -587,9 +587,8 @@ Public Class WaveMainForm
         Dim DownloadingAlready As Boolean
         ' DownloadingAlready ends True as soon as one item is an in-progress entry, so the list stays
         ' while a download runs. An empty list gives False, so the list is rebuilt.
-        For Each ListBoxItem In DownloadManager.ListBox1.Items
-            Dim [String] As String = ListBoxItem
-            If [String].StartsWith("Currently downloading") Then
+        For Each ListBoxItem As String In DownloadManager.ListBox1.Items
+            If ListBoxItem.StartsWith("Currently downloading") Then
                 DownloadingAlready = True
                 Exit For
             End If
@@ -640,9 +639,8 @@ Public Class WaveMainForm
     Private Sub WaveMainForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Asks once per in-progress item. Answering No to any prompt cancels the close, and a
         ' later Yes does not undo it.
-        For Each ListBoxItem In DownloadManager.ListBox1.Items
-            Dim [String] As String = ListBoxItem
-            If [String].StartsWith("Currently downloading") Then
+        For Each ListBoxItem As String In DownloadManager.ListBox1.Items
+            If ListBoxItem.StartsWith("Currently downloading") Then
                 If MsgBox("There are downloads in progress, are you sure you want to quit?", MsgBoxStyle.YesNo, "Wave") = MsgBoxResult.No Then
                     e.Cancel = True
                 End If
@@ -701,10 +699,10 @@ Public Class WaveMainForm
 
 
     ''' <summary>
-    ''' Bound to Move, not Resize. A full working-area window moved away from (0,0) shrinks to
-    ''' MinimumSize plus 20 (546 x 417).
+    ''' A full working-area window moved away from (0,0) shrinks to MinimumSize plus 20
+    ''' (546 x 417).
     ''' </summary>
-    Private Sub WaveMainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Move
+    Private Sub WaveMainForm_Move(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Move
         If Not Me.Location = New Point(0, 0) Then
             If Me.Size = My.Computer.Screen.WorkingArea.Size Then
                 Me.Width = Me.MinimumSize.Width + 20
@@ -753,7 +751,7 @@ Public Class WaveMainForm
             AddTab.Width = 57
         Next
         ' Only an instance not started with "-open" listens for handoffs.
-        If Not addexption Then
+        If Not StartedWithOpen Then
             BackgroundWorker1.RunWorkerAsync()
         End If
 
