@@ -147,35 +147,35 @@ Module Tab
     End Sub
     Private IsDragging As Boolean
     Private TabMouseX As Integer
-    Private InInt As Integer
+    Private ScrollAtMouseDown As Integer
     Public Sub TabDrag(sender As Label, e As MouseEventArgs)
         If IsDragging = True Then
-            WaveMainForm.TabsPanel.AutoScrollPosition = New Point((Control.MousePosition.X - WaveMainForm.Location.X - BorderWidth - TabMouseX) * -1 + InInt, WaveMainForm.TabsPanel.AutoScrollPosition.Y)
+            WaveMainForm.TabsPanel.AutoScrollPosition = New Point((Control.MousePosition.X - WaveMainForm.Location.X - BorderWidth - TabMouseX) * -1 + ScrollAtMouseDown, WaveMainForm.TabsPanel.AutoScrollPosition.Y)
         End If
     End Sub
     Public Sub CloseTab(ByVal sender As Object, ByVal e As EventArgs)
         On Error Resume Next
         Dim TabClosing As String = sender.name.replace("Close", "")
-        Dim CloseBtn As Label = DirectCast(WaveMainForm.TabsPanel.Controls(TabClosing), Label)
+        Dim ClosingTab As Label = DirectCast(WaveMainForm.TabsPanel.Controls(TabClosing), Label)
         Dim CloseTabBtn As Label = DirectCast(WaveMainForm.TabsPanel.Controls(TabClosing & "Close"), Label)
         Dim WebBrowser As WebControl = DirectCast(WaveMainForm.Controls(TabClosing & "Browser"), WebControl)
-        LastCloseTabUrl = DirectCast(WaveMainForm.Controls(TabClosing & "Browser"), WebControl).Source.ToString
-        DirectCast(WaveMainForm.TabsPanel.Controls(TabClosing & "Close"), Label).Dispose()
-        DirectCast(WaveMainForm.TabsPanel.Controls(TabClosing), Label).Dispose()
-        DirectCast(WaveMainForm.Controls(TabClosing & "Browser"), WebControl).Dispose()
+        LastCloseTabUrl = WebBrowser.Source.ToString
+        CloseTabBtn.Dispose()
+        ClosingTab.Dispose()
+        WebBrowser.Dispose()
         On Error Resume Next
         Dim NewSelectedTab As Label = DirectCast(WaveMainForm.TabsPanel.Controls(WaveMainForm.TabsPanel.Controls.Count - 3), Label)
         TabClick(NewSelectedTab, Nothing)
         If WaveMainForm.TabsPanel.Controls.Count = 1 Then
             Open("http://midenor.com/wave", False, True)
         End If
-        RemoveHandler CloseBtn.Click, AddressOf TabClick
-        RemoveHandler CloseBtn.MouseMove, AddressOf TabDrag
+        RemoveHandler ClosingTab.Click, AddressOf TabClick
+        RemoveHandler ClosingTab.MouseMove, AddressOf TabDrag
         RemoveHandler CloseTabBtn.Click, AddressOf CloseTab
-        RemoveHandler CloseBtn.MouseEnter, AddressOf TabEnter
-        RemoveHandler CloseBtn.MouseLeave, AddressOf TabLeave
-        RemoveHandler CloseBtn.MouseDown, AddressOf TabMouseDown
-        RemoveHandler CloseBtn.MouseUp, AddressOf TabMouseUp
+        RemoveHandler ClosingTab.MouseEnter, AddressOf TabEnter
+        RemoveHandler ClosingTab.MouseLeave, AddressOf TabLeave
+        RemoveHandler ClosingTab.MouseDown, AddressOf TabMouseDown
+        RemoveHandler ClosingTab.MouseUp, AddressOf TabMouseUp
         RemoveHandler WebBrowser.PrintRequest, AddressOf PrintRequest
         RemoveHandler WebBrowser.TitleChanged, AddressOf TitleChanged
         RemoveHandler WebBrowser.ShowContextMenu, AddressOf WebContextMenu
@@ -194,12 +194,11 @@ Module Tab
         SelectedTab = sender
         Settings.UpdateTabs()
         sender.BackColor = Settings.TabSelectedColor
-        DirectCast(WaveMainForm.TabsPanel.Controls(sender.Name & "Close"), Label).BackColor = sender.BackColor
+        WaveMainForm.TabsPanel.Controls(sender.Name & "Close").BackColor = sender.BackColor
         For Each Browser As WebControl In WaveMainForm.Controls.OfType(Of WebControl)()
             Browser.Hide()
         Next
-        Dim TabBrowser As WebControl = DirectCast(WaveMainForm.Controls(sender.Name & "Browser"), WebControl)
-        SelectedBrowser = TabBrowser
+        SelectedBrowser = DirectCast(WaveMainForm.Controls(sender.Name & "Browser"), WebControl)
         SelectedBrowser.BringToFront()
         SelectedBrowser.Show()
         WaveMainForm.URL.Text = SelectedBrowser.Source.ToString
@@ -207,7 +206,7 @@ Module Tab
     Public Sub WebbrowserNavigated(sender As WebControl, e As FrameEventArgs)
         On Error Resume Next
         If e.IsMainFrame = True Then
-            Dim BrowserTabName As String = sender.Name.ToString.Replace("Browser", "")
+            Dim BrowserTabName As String = sender.Name.Replace("Browser", "")
             If SelectedTab.Name = BrowserTabName Then
                 WaveMainForm.URL.Text = e.Url.ToString
             End If
@@ -216,15 +215,15 @@ Module Tab
     Public Sub TitleChanged(ByVal sender As Object, ByVal e As TitleChangedEventArgs)
         Dim BrowserTabName As String = sender.Name.Replace("Browser", "")
         If sender.Title.Length > 19 Then
-            DirectCast(WaveMainForm.TabsPanel.Controls(BrowserTabName), Label).Text = e.Title.Substring(0, 16) & "..."
+            WaveMainForm.TabsPanel.Controls(BrowserTabName).Text = e.Title.Substring(0, 16) & "..."
         Else
-            DirectCast(WaveMainForm.TabsPanel.Controls(BrowserTabName), Label).Text = e.Title
+            WaveMainForm.TabsPanel.Controls(BrowserTabName).Text = e.Title
         End If
     End Sub
     Public Sub WebbrowserNavigating(sender As WebControl, e As LoadingFrameEventArgs)
         On Error Resume Next
         If e.IsMainFrame = True Then
-            Dim BrowserTabName As String = sender.Name.ToString.Replace("Browser", "") 'Gets the tab name that owns the webbrowser 
+            Dim BrowserTabName As String = sender.Name.Replace("Browser", "") 'Gets the tab name that owns the webbrowser 
             My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt", vbNewLine & e.Url.ToString, True)
             WaveMainForm.URL.AutoCompleteCustomSource.Add(e.Url.ToString)
             If SelectedTab.Name = BrowserTabName Then
@@ -241,7 +240,7 @@ Module Tab
         Else
             sender.BackColor = Settings.HoverColor
         End If
-        DirectCast(WaveMainForm.TabsPanel.Controls(sender.Name & "Close"), Label).BackColor = sender.BackColor
+        WaveMainForm.TabsPanel.Controls(sender.Name & "Close").BackColor = sender.BackColor
     End Sub
     Public Sub TabLeave(ByVal sender As Label, ByVal e As EventArgs)
         On Error Resume Next
@@ -250,17 +249,17 @@ Module Tab
         Else
             sender.BackColor = Settings.TabColor
         End If
-        DirectCast(WaveMainForm.TabsPanel.Controls(sender.Name & "Close"), Label).BackColor = sender.BackColor
+        WaveMainForm.TabsPanel.Controls(sender.Name & "Close").BackColor = sender.BackColor
     End Sub
     Public Sub TabMouseDown(ByVal sender As Label, ByVal e As MouseEventArgs)
-        DirectCast(WaveMainForm.TabsPanel.Controls(sender.Name & "Close"), Label).BackColor = Settings.TabSelectedColor
+        WaveMainForm.TabsPanel.Controls(sender.Name & "Close").BackColor = Settings.TabSelectedColor
         sender.BackColor = Settings.TabSelectedColor
         TabMouseX = e.X + sender.Location.X
-        InInt = WaveMainForm.TabsPanel.HorizontalScroll.Value
+        ScrollAtMouseDown = WaveMainForm.TabsPanel.HorizontalScroll.Value
         IsDragging = True
     End Sub
     Public Sub TabMouseUp(ByVal sender As Label, ByVal e As MouseEventArgs)
-        DirectCast(WaveMainForm.TabsPanel.Controls(sender.Name & "Close"), Label).BackColor = Settings.TabSelectedColor
+        WaveMainForm.TabsPanel.Controls(sender.Name & "Close").BackColor = Settings.TabSelectedColor
         sender.BackColor = Settings.TabSelectedColor
         IsDragging = False
     End Sub
@@ -277,13 +276,13 @@ Module Tab
         Try
             For Each file In e.Files
                 WaveMainForm.PrintBtn.Text = "Opening PDF"
-                Dim Process = New Process()
+                Dim PdfProcess = New Process()
                 Dim start = New ProcessStartInfo(file)
                 start.UseShellExecute = True
                 start.WindowStyle = ProcessWindowStyle.Normal
 
-                Process.StartInfo = start
-                Process.Start()
+                PdfProcess.StartInfo = start
+                PdfProcess.Start()
             Next
             WaveMainForm.PrintBtn.Text = "Print"
         Catch ex As Exception
