@@ -16,7 +16,7 @@ Public Class CustomDeleteHistory
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
         Try
-            Dim alltextal = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
+            Dim HistoryText = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
             ' Walk the selection from the highest index down. Each RemoveAt shifts the items after
             ' it, so going upwards would remove the wrong rows once the first one is gone.
             For x = CheckedListbox1.SelectedIndices.Count - 1 To 0 Step -1
@@ -34,11 +34,10 @@ Public Class CustomDeleteHistory
             WaveMainForm.URL.AutoCompleteCustomSource.Clear()
             ' The suggestions are reloaded from the file just written, so the address bar matches
             ' what is on disk.
-            Dim concat() As String = File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
-            WaveMainForm.URL.AutoCompleteCustomSource.AddRange(concat)
-            MsgBox("Deleted succesfully", 0, "Wave")
+            WaveMainForm.URL.AutoCompleteCustomSource.AddRange(File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt"))
+            MsgBox("Deleted succesfully", MsgBoxStyle.OkOnly, "Wave")
         Catch ex As Exception
-            MsgBox("Failed to delete", 0, "Wave")
+            MsgBox("Failed to delete", MsgBoxStyle.OkOnly, "Wave")
         End Try
         ' The dialog closes after both success and failure.
         Me.Close()
@@ -54,7 +53,7 @@ Public Class CustomDeleteHistory
         ' in the list while the rows are removed from the last one up.
         CheckedListbox1.TopIndex = 0
         Try
-            Dim alltextal = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
+            Dim HistoryText = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
             For x = CheckedListbox1.SelectedIndices.Count - 1 To 0 Step -1
                 CheckedListbox1.Items.RemoveAt(CheckedListbox1.SelectedIndices(x))
             Next
@@ -66,11 +65,10 @@ Public Class CustomDeleteHistory
             fr.Close()
             'end
             WaveMainForm.URL.AutoCompleteCustomSource.Clear()
-            Dim concat() As String = File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt")
-            WaveMainForm.URL.AutoCompleteCustomSource.AddRange(concat)
-            MsgBox("Deleted succesfully", 0, "Wave")
+            WaveMainForm.URL.AutoCompleteCustomSource.AddRange(File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt"))
+            MsgBox("Deleted succesfully", MsgBoxStyle.OkOnly, "Wave")
         Catch ex As Exception
-            MsgBox("Failed to delete", 0, "Wave")
+            MsgBox("Failed to delete", MsgBoxStyle.OkOnly, "Wave")
         End Try
         Me.Close()
     End Sub

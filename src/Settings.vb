@@ -124,8 +124,7 @@ Module Settings
 
         WaveMainForm.URL.AutoCompleteSource = AutoCompleteSource.CustomSource
         ' One history entry per line.
-        Dim file4 As String() = System.IO.File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\his.txt")
-        WaveMainForm.URL.AutoCompleteCustomSource.AddRange(file4)
+        WaveMainForm.URL.AutoCompleteCustomSource.AddRange(System.IO.File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\his.txt"))
 
         ' Maps the prefix back to its combo entry by the lowercase host name inside it. If several
         ' match, the last check wins.
@@ -144,18 +143,14 @@ Module Settings
 
         If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\favorites.midenor") Then
             ' One favourite per line. It replaces whatever the list held.
-            Dim file5 As String() = System.IO.File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\favorites.midenor")
+            Dim FavoriteLinks As String() = System.IO.File.ReadAllLines(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\favorites.midenor")
             MenuForm.LinksList.Items.Clear()
-            MenuForm.LinksList.Items.AddRange(file5)
+            MenuForm.LinksList.Items.AddRange(FavoriteLinks)
         Else
             ' With no file yet, one is created holding the items LinksList already has, one per
             ' line.
             My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave")
-            Dim favoritesFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\favorites.midenor"
-
-            Dim filecreate As System.IO.FileStream =
-                System.IO.File.Create(favoritesFile)
-            filecreate.Close()
+            System.IO.File.Create(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\favorites.midenor").Close()
 
             Dim strm As New System.IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Wave\favorites.midenor")
             For i = 0 To MenuForm.LinksList.Items.Count - 1

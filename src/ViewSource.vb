@@ -96,7 +96,7 @@ Public Class ViewSource
                 RightBorder.Enabled = True
                 BottomBorder.Enabled = True
                 Maximized = False
-                Math.Round(CDec(MouseDownLocX), MidpointRounding.AwayFromZero)
+                Math.Round(MouseDownLocX, MidpointRounding.AwayFromZero)
             End If
 
             ' A half-width, full-height size means the window was edge-snapped. Dragging it back
@@ -201,16 +201,14 @@ Public Class ViewSource
     Private Sub Label2_Click(sender As System.Object, e As System.EventArgs) Handles Label2.Click
         ' LoadHTML targets the selected tab, so the tab opened here must already be selected.
         Tab.Open("about:blank", False, True)
-        Dim viewsourceprefix = Me.RichTextBox1.Text
         ' Replace is case-sensitive and affects every match, e.g. "<title>Home" becomes
         ' "<title>*Edited: Home".
-        Tab.SelectedBrowser.LoadHTML(viewsourceprefix.Replace("<title>", "<title>*Edited: "))
+        Tab.SelectedBrowser.LoadHTML(Me.RichTextBox1.Text.Replace("<title>", "<title>*Edited: "))
         WaveMainForm.Activate()
     End Sub
 
     Private Sub Label3_Click(sender As System.Object, e As System.EventArgs) Handles Label3.Click
-        Dim viewsource2prefix = Me.RichTextBox1.Text
-        Tab.SelectedBrowser.LoadHTML(viewsource2prefix.Replace("<title>", "<title>*Edited: "))
+        Tab.SelectedBrowser.LoadHTML(Me.RichTextBox1.Text.Replace("<title>", "<title>*Edited: "))
         WaveMainForm.Activate()
     End Sub
 End Class
