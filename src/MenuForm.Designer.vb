@@ -41,7 +41,7 @@ Partial Class MenuForm
         Me.Label9 = New System.Windows.Forms.Label()
         Me.LinksList = New System.Windows.Forms.ListBox()
         Me.DeleteLink = New System.Windows.Forms.Label()
-        Me.AddTab = New System.Windows.Forms.Label()
+        Me.DeleteHistory = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
@@ -184,7 +184,7 @@ Partial Class MenuForm
         Me.MenuPanel.Controls.Add(Me.Label6)
         Me.MenuPanel.Controls.Add(Me.Label5)
         Me.MenuPanel.Controls.Add(Me.Label3)
-        Me.MenuPanel.Controls.Add(Me.AddTab)
+        Me.MenuPanel.Controls.Add(Me.DeleteHistory)
         Me.MenuPanel.Controls.Add(Me.Label1)
         Me.MenuPanel.Controls.Add(Me.Label2)
         Me.MenuPanel.Controls.Add(Me.Label8)
@@ -241,20 +241,20 @@ Partial Class MenuForm
         Me.DeleteLink.Text = "Delete"
         Me.DeleteLink.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'AddTab
+        'DeleteHistory
         '
-        Me.AddTab.Cursor = System.Windows.Forms.Cursors.Arrow
-        Me.AddTab.Font = New System.Drawing.Font("Segoe UI", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.AddTab.ForeColor = System.Drawing.Color.White
-        Me.AddTab.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.AddTab.Location = New System.Drawing.Point(4, 111)
-        Me.AddTab.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
-        Me.AddTab.Name = "AddTab"
-        Me.AddTab.Padding = New System.Windows.Forms.Padding(5)
-        Me.AddTab.Size = New System.Drawing.Size(197, 34)
-        Me.AddTab.TabIndex = 126
-        Me.AddTab.Text = "Delete history"
-        Me.AddTab.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.DeleteHistory.Cursor = System.Windows.Forms.Cursors.Arrow
+        Me.DeleteHistory.Font = New System.Drawing.Font("Segoe UI", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DeleteHistory.ForeColor = System.Drawing.Color.White
+        Me.DeleteHistory.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.DeleteHistory.Location = New System.Drawing.Point(4, 111)
+        Me.DeleteHistory.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.DeleteHistory.Name = "DeleteHistory"
+        Me.DeleteHistory.Padding = New System.Windows.Forms.Padding(5)
+        Me.DeleteHistory.Size = New System.Drawing.Size(197, 34)
+        Me.DeleteHistory.TabIndex = 126
+        Me.DeleteHistory.Text = "Delete history"
+        Me.DeleteHistory.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Label1
         '
@@ -379,7 +379,7 @@ Partial Class MenuForm
     Friend WithEvents MenuPanel As System.Windows.Forms.Panel
     Friend WithEvents ZoomOut As System.Windows.Forms.Label
     Friend WithEvents ZoomIn As System.Windows.Forms.Label
-    Friend WithEvents AddTab As System.Windows.Forms.Label
+    Friend WithEvents DeleteHistory As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label

@@ -3,7 +3,7 @@ Public Class MenuForm
     ''' Zoom percentage shown in Label4, starting at the designer's "100%". It moves in steps of 20
     ''' and stays between -60 and 280, e.g. 100 to 120 to 140.
     ''' </summary>
-    Dim i As Integer = 100
+    Dim ZoomPercent As Integer = 100
     Private Sub MenuForm_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
         ' The menu closes as soon as it loses focus.
         Me.Hide()
@@ -89,7 +89,7 @@ Public Class MenuForm
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles DeleteLink.Click
+    Private Sub DeleteLink_Click(sender As Object, e As EventArgs) Handles DeleteLink.Click
         LinksList.Items.Remove(LinksList.SelectedItem)
         ' The StreamWriter overwrites, so the favourites file is rewritten as the whole remaining
         ' list, one link per line in list order.
@@ -118,17 +118,17 @@ Public Class MenuForm
     End Property
 
     Private Sub ZoomIn_Click(sender As Object, e As EventArgs) Handles ZoomIn.Click
-        If i < 280 Then
-            i = i + 20
-            Label4.Text = i & "%"
+        If ZoomPercent < 280 Then
+            ZoomPercent = ZoomPercent + 20
+            Label4.Text = ZoomPercent & "%"
             Tab.SelectedBrowser.ZoomIn()
         End If
     End Sub
 
     Private Sub ZoomOut_Click(sender As Object, e As EventArgs) Handles ZoomOut.Click
-        If i > -60 Then
-            i = i - 20
-            Label4.Text = i & "%"
+        If ZoomPercent > -60 Then
+            ZoomPercent = ZoomPercent - 20
+            Label4.Text = ZoomPercent & "%"
             Tab.SelectedBrowser.ZoomOut()
         End If
     End Sub
@@ -138,7 +138,7 @@ Public Class MenuForm
         Tab.SelectedBrowser.GoForward()
     End Sub
 
-    Private Sub AddTab_Click(sender As Object, e As EventArgs) Handles AddTab.Click
+    Private Sub DeleteHistory_Click(sender As Object, e As EventArgs) Handles DeleteHistory.Click
         ' History is reset to the single entry "about:blank" before the autocomplete list is
         ' cleared.
         My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\his.txt", "about:blank", False)
@@ -198,13 +198,13 @@ Public Class MenuForm
             ' first.
             CustomDeleteHistory.CheckedListbox1.Items.Insert(0, entry)
         Next
-        For Each cc As Panel In CustomDeleteHistory.Controls.OfType(Of Panel)()
-            For Each bb As Label In cc.Controls.OfType(Of Label)()
-                AddHandler bb.MouseEnter, AddressOf LabelEnterColor
-                AddHandler bb.MouseLeave, AddressOf LabelLeaveColor
-                bb.ForeColor = TextColor
+        For Each Panel As Panel In CustomDeleteHistory.Controls.OfType(Of Panel)()
+            For Each Label As Label In Panel.Controls.OfType(Of Label)()
+                AddHandler Label.MouseEnter, AddressOf LabelEnterColor
+                AddHandler Label.MouseLeave, AddressOf LabelLeaveColor
+                Label.ForeColor = TextColor
             Next
-            cc.BackColor = WindowColor
+            Panel.BackColor = WindowColor
         Next
         CustomDeleteHistory.BackColor = WindowColor
         CustomDeleteHistory.CheckedListbox1.BackColor = WindowColor

@@ -93,7 +93,7 @@ Public Class MenuTests
         Run(Sub()
                 Dim main = Forms.WaveMainForm
                 main.URL.AutoCompleteCustomSource.Add("http://visited.example/")
-                Raise(Forms.MenuForm.AddTab, "Click", EventArgs.Empty)
+                Raise(Forms.MenuForm.DeleteHistory, "Click", EventArgs.Empty)
                 Assert.Equal("about:blank", File.ReadAllText(Documents & "/his.txt"))
                 Assert.Equal(0, main.URL.AutoCompleteCustomSource.Count)
             End Sub)
