@@ -25,14 +25,14 @@ Public Class DownloadManager
                 Shell("""" & ListBox2.SelectedItem.ToString & """")
             Catch ex As Exception
                 Try
-                    Dim default_browser As New Process()
+                    Dim FileOpener As New Process()
                     Dim starter As New ProcessStartInfo(CType(ListBox2.SelectedItem, String))
                     ' Shell execution opens the file with the program Windows associates with its
                     ' extension.
                     starter.UseShellExecute = True
                     starter.WindowStyle = ProcessWindowStyle.Normal
-                    default_browser.StartInfo = starter
-                    default_browser.Start()
+                    FileOpener.StartInfo = starter
+                    FileOpener.Start()
                 Catch ex2 As Exception
                     If MsgBox("Wave couldn't open the file. Would you like to open the folder where this download is located at?", MsgBoxStyle.YesNo, "Wave") = MsgBoxResult.Yes Then
                         ' This opens the fixed Downloads folder under Documents, not the folder of
@@ -82,10 +82,10 @@ Public Class DownloadManager
             Dim b As Font = New Font(e.Font.FontFamily, e.Font.Size, FontStyle.Bold)
             ' Starting one pixel down leaves the top separator line visible above the highlight.
             e.Graphics.FillRectangle(New SolidBrush(Settings.TabSelectedColor), e.Bounds.X, e.Bounds.Y + 1, e.Bounds.Width, e.Bounds.Height - 1)
-            e.Graphics.DrawString(ListBox1.Items.Item(CType(e.Index, Int32)), b, New SolidBrush(Settings.TextColor), e.Bounds)
+            e.Graphics.DrawString(ListBox1.Items.Item(e.Index), b, New SolidBrush(Settings.TextColor), e.Bounds)
         Else
             e.DrawBackground()
-            e.Graphics.DrawString(ListBox1.Items.Item(CType(e.Index, Int32)), e.Font, New SolidBrush(Settings.TextColor), e.Bounds)
+            e.Graphics.DrawString(ListBox1.Items.Item(e.Index), e.Font, New SolidBrush(Settings.TextColor), e.Bounds)
             e.Graphics.DrawLine(New Pen(Settings.WindowColor), e.Bounds.X, e.Bounds.Y + e.Bounds.Height, e.Bounds.X + e.Bounds.Width, e.Bounds.Y + e.Bounds.Height)
             e.Graphics.DrawLine(New Pen(Settings.WindowColor), e.Bounds.X, e.Bounds.Y, e.Bounds.X + e.Bounds.Width, e.Bounds.Y)
             ListBox1.ItemHeight = 65
@@ -155,18 +155,18 @@ Public Class DownloadManager
                     WaveMainForm.DownloadsBtn_Click(WaveMainForm.DownloadsBtn, Nothing)
                     ContextMenuStrip1.Hide()
                 Catch ex As Exception
-                    Dim isafile As [Boolean]
-                    ' isafile ends True as soon as one entry starts with "Currently downloading". An
-                    ' empty list, or one with finished entries only, leaves it False.
+                    Dim DownloadingAlready As Boolean
+                    ' DownloadingAlready ends True as soon as one entry starts with "Currently
+                    ' downloading". An empty list, or one with finished entries only, leaves it False.
                     For Each item As String In ListBox1.Items
                         If item.StartsWith("Currently downloading") Then
-                            isafile = True
+                            DownloadingAlready = True
                             Exit For
                         End If
                     Next
                     ' The lists are rebuilt from the Downloads folder only when no download is in
                     ' progress, so in-progress entries are not wiped out.
-                    If isafile = False Then
+                    If DownloadingAlready = False Then
                         ListBox1.Items.Clear()
                         ListBox2.Items.Clear()
                         For Each fileName As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Downloads")
@@ -192,22 +192,22 @@ Public Class DownloadManager
                         Shell("""" & ListBox2.SelectedItem.ToString & """")
                     Catch ex As Exception
                         Try
-                            Dim default_browser As New Process()
+                            Dim FileOpener As New Process()
                             Dim starter As New ProcessStartInfo(CType(ListBox2.SelectedItem, String))
                             starter.UseShellExecute = True
                             starter.WindowStyle = ProcessWindowStyle.Normal
-                            default_browser.StartInfo = starter
-                            default_browser.Start()
+                            FileOpener.StartInfo = starter
+                            FileOpener.Start()
                         Catch ex2 As Exception
 
-                            Dim isafile As [Boolean]
+                            Dim DownloadingAlready As Boolean
                             For Each item As String In ListBox1.Items
                                 If item.StartsWith("Currently downloading") Then
-                                    isafile = True
+                                    DownloadingAlready = True
                                     Exit For
                                 End If
                             Next
-                            If isafile = False Then
+                            If DownloadingAlready = False Then
                                 ListBox1.Items.Clear()
                                 ListBox2.Items.Clear()
                                 For Each fileName As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Midenor Programs\Downloads")
