@@ -14,13 +14,13 @@ Public Class ThemesForm
     Dim password As String
     Dim currentdirectory As String
     Dim OpenTheme As Boolean
-    Dim Prea As Color
-    Dim PreTxt As Color
+    Dim PreviewHoverColor As Color
+    Dim PreviewTextColor As Color
 
     'Vars for theme upload
     Dim ThemeLocation As String
     Dim Success As Boolean
-    Dim OrThmName As String
+    Dim OriginalThemeName As String
     Dim SecCode As String
     Dim ShowConf As Boolean
     Dim StatusTextUpload As String
@@ -97,12 +97,12 @@ Public Class ThemesForm
     End Sub
 
     Sub PreHover(ByVal sender As Object, ByVal e As EventArgs)
-        sender.ForeColor = Prea
+        sender.ForeColor = PreviewHoverColor
     End Sub
 
     Sub PreLeave(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            sender.ForeColor = PreTxt
+            sender.ForeColor = PreviewTextColor
         Catch ex As Exception
             sender.ForeColor = Color.White
         End Try
@@ -132,19 +132,19 @@ Public Class ThemesForm
         OpenTheme = True
     End Sub
 
-    Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
+    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
         Try
-            Dim cThemeDirectory As String
+            Dim ChosenThemeFile As String
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes")
                 Dim Rdr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(foundFile)
                 Dim CurLine = Rdr.ReadLine
                 If CurLine.Contains(ListBox1.SelectedItem.ToString) Then
-                    cThemeDirectory = foundFile
+                    ChosenThemeFile = foundFile
                 End If
                 Rdr.Close()
                 Rdr.Dispose()
             Next
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Theme", cThemeDirectory)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Midenor\Wave", "Theme", ChosenThemeFile)
             Dim strValue As String = My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("Theme")
             Dim Reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(strValue)
             Settings.ThemeName = Reader.ReadLine.ToString
@@ -172,7 +172,7 @@ Public Class ThemesForm
         sender.ForeColor = Color.White
     End Sub
 
-    Private Sub Label23_Click(sender As Object, e As EventArgs) Handles UploadThemeTab.Click
+    Private Sub UploadThemeTab_Click(sender As Object, e As EventArgs) Handles UploadThemeTab.Click
         If ListBox1.SelectedItem IsNot Nothing Then
             UploadThmPanel.BringToFront()
             CrtThemePanel.Hide()
@@ -189,7 +189,7 @@ Public Class ThemesForm
         LoadThemes.RunWorkerAsync()
     End Sub
 
-    Private Sub MenuForm_Deactive(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub ThemesForm_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
         Me.Hide()
         WaveMainForm.ThemesBtn.BackColor = WaveMainForm.Titlebar.BackColor
     End Sub
@@ -203,7 +203,7 @@ Public Class ThemesForm
 
     Private Sub SaveTheme_Click_1(sender As Object, e As EventArgs) Handles SaveTheme.Click
         Dim WindowColor As String
-        Dim TextColZ As String
+        Dim TextColor As String
         Dim MenuColor As String
         Dim HoverColor As String
         Dim TabColor As String
@@ -220,12 +220,12 @@ Public Class ThemesForm
         Else
             SaveTheme.Text = "Creating"
             WindowColor = System.Drawing.ColorTranslator.ToHtml(WinColorPreview.BackColor) & "<WindowColor>"
-            TextColZ = System.Drawing.ColorTranslator.ToHtml(TextcolorPreview.BackColor) & "<TextColor>"
+            TextColor = System.Drawing.ColorTranslator.ToHtml(TextcolorPreview.BackColor) & "<TextColor>"
             MenuColor = System.Drawing.ColorTranslator.ToHtml(MenuColorPreview.BackColor) & "<MenuColor>"
             HoverColor = System.Drawing.ColorTranslator.ToHtml(HoverColorPreview.BackColor) & "<HoverColor>"
             TabColor = System.Drawing.ColorTranslator.ToHtml(TabColorPreview.BackColor) & "<TabColor>"
             SelTabColor = System.Drawing.ColorTranslator.ToHtml(ChangeSelColorPreview.BackColor) & "<SelTabColor>"
-            My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\theme." & Me.TextBox1.Text & " by You.shaniotheme", Me.TextBox1.Text & " by You" & vbNewLine & WindowColor & vbNewLine & TextColZ & vbNewLine & MenuColor & vbNewLine & HoverColor & vbNewLine & TabColor & vbNewLine & SelTabColor, False)
+            My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\theme." & Me.TextBox1.Text & " by You.shaniotheme", Me.TextBox1.Text & " by You" & vbNewLine & WindowColor & vbNewLine & TextColor & vbNewLine & MenuColor & vbNewLine & HoverColor & vbNewLine & TabColor & vbNewLine & SelTabColor, False)
             MsgBox("Theme created!", MsgBoxStyle.OkOnly, "Success - Wave")
             Me.Show()
             Settings.ThemeName = Me.TextBox1.Text & " by You"
@@ -235,14 +235,13 @@ Public Class ThemesForm
         ListBox1.Items.Clear()
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes")
             Dim Rdr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(foundFile)
-            Dim filename As String = My.Computer.FileSystem.GetName(foundFile)
             ListBox1.Items.Add(Rdr.ReadLine.ToString)
             Rdr.Close()
         Next
     End Sub
 
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
-        OrThmName = Settings.ThemeName
+        OriginalThemeName = Settings.ThemeName
         Label4.Show()
         Settings.WindowColor = WinColorPreview.BackColor
         Settings.TextColor = TextcolorPreview.BackColor
@@ -258,7 +257,7 @@ Public Class ThemesForm
 
 
     Private Sub Label4_Click(sender As Object, e As EventArgs) Handles Label4.Click
-        Settings.ThemeName = OrThmName
+        Settings.ThemeName = OriginalThemeName
         Label4.Hide()
         Settings.UpdateTheme(False)
     End Sub
@@ -326,8 +325,8 @@ Public Class ThemesForm
         Dim FileWithoutDirectory As String = My.Computer.FileSystem.GetName(CurThemeLocation)
         If CheckIfFtpFileExists("ftp://themes.example/themes/" & FileWithoutDirectory.Replace("You", UploadName)) = False Then
             If My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("ConfirmedEmail") = "no" Or My.Computer.Registry.CurrentUser.OpenSubKey("Midenor\Wave").GetValue("ConfirmedEmail") <> UploadEmail.ToLower Then
-                Dim ConfText As Boolean = UiMsgBox("We need to confirm your email, we are going to send a confirmation code to your email. If your email is confirmed, we will save it for next time so you don't have to confirm your email again. Send email to " & UploadEmail & "?", MsgBoxStyle.YesNo, "Wave - First time confirm email.") = MsgBoxResult.Yes
-                If ConfText = True Then
+                Dim SendConfirmation As Boolean = UiMsgBox("We need to confirm your email, we are going to send a confirmation code to your email. If your email is confirmed, we will save it for next time so you don't have to confirm your email again. Send email to " & UploadEmail & "?", MsgBoxStyle.YesNo, "Wave - First time confirm email.") = MsgBoxResult.Yes
+                If SendConfirmation = True Then
                     ' Characters to use within the confirmation code'
                     Dim Symbols As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
                     Dim Randomclass As System.Security.Cryptography.RandomNumberGenerator = System.Security.Cryptography.RandomNumberGenerator.Create()
@@ -402,18 +401,16 @@ Public Class ThemesForm
                 Try
                     StatusTextUpload = "Uploading"
                     UploadTheme.ReportProgress(1)
-                    Dim RemFileLoc As String = CurThemeLocation
-                    Dim OldFileName As String = My.Computer.FileSystem.GetName(RemFileLoc)
-                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & OldFileName.Replace("You", UploadName)), System.Net.FtpWebRequest)
+                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & FileWithoutDirectory.Replace("You", UploadName)), System.Net.FtpWebRequest)
                     ftpRequest.Credentials = New System.Net.NetworkCredential("FTP_USER", "FTP_PASSWORD")
                     ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile
                     If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor") Then My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
-                    My.Computer.FileSystem.CopyFile(RemFileLoc, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    My.Computer.FileSystem.CopyFile(CurThemeLocation, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
                     My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor", My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor").Replace("You", UploadName), False)
-                    Dim fileReader = IO.File.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    Dim fileBytes = IO.File.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
                     ' The request stream is opened once the file steps are done, so none of them leaves it open.
                     Dim FtpStream As System.IO.Stream = ftpRequest.GetRequestStream()
-                    FtpStream.Write(fileReader, 0, fileReader.Length)
+                    FtpStream.Write(fileBytes, 0, fileBytes.Length)
 
                     FtpStream.Close()
                     FtpStream.Dispose()
@@ -430,18 +427,16 @@ Public Class ThemesForm
                 Try
                     StatusTextUpload = "Uploading"
                     UploadTheme.ReportProgress(1)
-                    Dim RemFileLoc As String = CurThemeLocation
-                    Dim OldFileName As String = My.Computer.FileSystem.GetName(RemFileLoc)
-                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & OldFileName.Replace("You", UploadName)), System.Net.FtpWebRequest)
+                    Dim ftpRequest As System.Net.FtpWebRequest = CType(System.Net.WebRequest.Create("ftp://themes.example/themes/" & FileWithoutDirectory.Replace("You", UploadName)), System.Net.FtpWebRequest)
                     ftpRequest.Credentials = New System.Net.NetworkCredential("FTP_USER", "FTP_PASSWORD")
                     ftpRequest.Method = System.Net.WebRequestMethods.Ftp.UploadFile
                     If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor") Then My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
-                    My.Computer.FileSystem.CopyFile(RemFileLoc, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    My.Computer.FileSystem.CopyFile(CurThemeLocation, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
                     My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor", My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor").Replace("You", UploadName), False)
-                    Dim fileReader = IO.File.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
+                    Dim fileBytes = IO.File.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes\Temp\temp.midenor")
                     ' The request stream is opened once the file steps are done, so none of them leaves it open.
                     Dim FtpStream As System.IO.Stream = ftpRequest.GetRequestStream()
-                    FtpStream.Write(fileReader, 0, fileReader.Length)
+                    FtpStream.Write(fileBytes, 0, fileBytes.Length)
 
                     FtpStream.Close()
                     FtpStream.Dispose()
@@ -572,7 +567,6 @@ Public Class ThemesForm
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes")
 
             Dim Rdr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(foundFile)
-            Dim filename As String = My.Computer.FileSystem.GetName(foundFile)
             If Not DeleteQueue.Items.Contains(foundFile) Then
                 ListBox1.Items.Add(Rdr.ReadLine.ToString)
             End If
@@ -621,7 +615,7 @@ Public Class ThemesForm
         For Each lbl As Label In Panel15.Controls
             lbl.ForeColor = TextcolorPreview.BackColor
         Next
-        PreTxt = TextcolorPreview.BackColor
+        PreviewTextColor = TextcolorPreview.BackColor
     End Sub
 
     Private Sub MenuColorPreview_BackColorChanged(sender As Object, e As EventArgs) Handles MenuColorPreview.BackColorChanged
@@ -629,7 +623,7 @@ Public Class ThemesForm
     End Sub
 
     Private Sub HoverColorPreview_BackColorChanged(sender As Object, e As EventArgs) Handles HoverColorPreview.BackColorChanged
-        Prea = HoverColorPreview.BackColor
+        PreviewHoverColor = HoverColorPreview.BackColor
         For Each lbl As Label In Panel15.Controls
             ' Taken off first, so each label keeps one of each handler.
             RemoveHandler lbl.MouseEnter, AddressOf PreHover
@@ -661,7 +655,6 @@ Public Class ThemesForm
             ListBox1.Items.Clear()
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes")
                 Dim Rdr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(foundFile)
-                Dim filename As String = My.Computer.FileSystem.GetName(foundFile)
                 If Not DeleteQueue.Items.Contains(foundFile) Then
                     ListBox1.Items.Add(Rdr.ReadLine.ToString)
                 End If
@@ -776,7 +769,6 @@ Public Class ThemesForm
         ListBox1.Items.Clear()
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\Themes")
             Dim Rdr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(foundFile)
-            Dim filename As String = My.Computer.FileSystem.GetName(foundFile)
             If Not DeleteQueue.Items.Contains(foundFile) Then
                 ListBox1.Items.Add(Rdr.ReadLine.ToString)
             End If
