@@ -166,21 +166,8 @@ Public Class MenuForm
     End Sub
 
     Private Sub LinksList_KeyDown(sender As Object, e As KeyEventArgs) Handles LinksList.KeyDown
-        If e.KeyCode = Keys.Delete Then
-            Try
-                LinksList.Items.Remove(LinksList.SelectedItem)
-                Using fileWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Midenor Programs\Wave\favorites.midenor")
-                    Dim i As Integer
-
-                    For i = 0 To LinksList.Items.Count - 1
-                        fileWriter.WriteLine(LinksList.Items(i))
-                    Next
-                    fileWriter.Close()
-                End Using
-            Catch ex As Exception
-                MsgBox("Wave couldn't save your favorite links.", , "Wave")
-            End Try
-        End If
+        ' The Delete key does what the Delete button does.
+        If e.KeyCode = Keys.Delete Then DeleteLink_Click(DeleteLink, EventArgs.Empty)
     End Sub
 
     Private Sub MenuForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
