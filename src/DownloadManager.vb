@@ -26,7 +26,7 @@ Public Class DownloadManager
             Catch ex As Exception
                 Try
                     Dim FileOpener As New Process()
-                    Dim starter As New ProcessStartInfo(CType(ListBox2.SelectedItem, String))
+                    Dim starter As New ProcessStartInfo(ListBox2.SelectedItem)
                     ' Shell execution opens the file with the program Windows associates with its
                     ' extension.
                     starter.UseShellExecute = True
@@ -57,13 +57,13 @@ Public Class DownloadManager
         Try
             ' With AllDialogs, the user can cancel the confirmation, which raises an exception and
             ' lands in the Catch below just like a failed delete.
-            My.Computer.FileSystem.DeleteFile(CType(ListBox2.SelectedItem, String), FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
-            Dim a As Integer
+            My.Computer.FileSystem.DeleteFile(ListBox2.SelectedItem, FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
+            Dim RemovedIndex As Integer
             ' The index is read before either removal so that the same position is taken out of
             ' both lists.
-            a = ListBox1.SelectedIndex
-            ListBox1.Items.RemoveAt(a)
-            ListBox2.Items.RemoveAt(a)
+            RemovedIndex = ListBox1.SelectedIndex
+            ListBox1.Items.RemoveAt(RemovedIndex)
+            ListBox2.Items.RemoveAt(RemovedIndex)
             ContextMenuStrip1.Hide()
         Catch ex As Exception
             If MsgBox("Wave couldn't delete the file. Would you like to open the folder where this download is located at?", MsgBoxStyle.YesNo, "Wave") = MsgBoxResult.Yes Then
@@ -79,10 +79,10 @@ Public Class DownloadManager
         ' highlight, and every other state the plain item.
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
             e.DrawBackground()
-            Dim b As Font = New Font(e.Font.FontFamily, e.Font.Size, FontStyle.Bold)
+            Dim BoldFont As Font = New Font(e.Font.FontFamily, e.Font.Size, FontStyle.Bold)
             ' Starting one pixel down leaves the top separator line visible above the highlight.
             e.Graphics.FillRectangle(New SolidBrush(Settings.TabSelectedColor), e.Bounds.X, e.Bounds.Y + 1, e.Bounds.Width, e.Bounds.Height - 1)
-            e.Graphics.DrawString(ListBox1.Items.Item(e.Index), b, New SolidBrush(Settings.TextColor), e.Bounds)
+            e.Graphics.DrawString(ListBox1.Items.Item(e.Index), BoldFont, New SolidBrush(Settings.TextColor), e.Bounds)
         Else
             e.DrawBackground()
             e.Graphics.DrawString(ListBox1.Items.Item(e.Index), e.Font, New SolidBrush(Settings.TextColor), e.Bounds)
@@ -147,11 +147,11 @@ Public Class DownloadManager
         If ListBox1.SelectedItem IsNot Nothing Then
             If e.KeyCode = Keys.Delete Then
                 Try
-                    My.Computer.FileSystem.DeleteFile(CType(ListBox2.SelectedItem, String), FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
-                    Dim a As Integer
-                    a = ListBox1.SelectedIndex
-                    ListBox1.Items.RemoveAt(a)
-                    ListBox2.Items.RemoveAt(a)
+                    My.Computer.FileSystem.DeleteFile(ListBox2.SelectedItem, FileIO.UIOption.AllDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                    Dim RemovedIndex As Integer
+                    RemovedIndex = ListBox1.SelectedIndex
+                    ListBox1.Items.RemoveAt(RemovedIndex)
+                    ListBox2.Items.RemoveAt(RemovedIndex)
                     WaveMainForm.DownloadsBtn_Click(WaveMainForm.DownloadsBtn, Nothing)
                     ContextMenuStrip1.Hide()
                 Catch ex As Exception
@@ -193,7 +193,7 @@ Public Class DownloadManager
                     Catch ex As Exception
                         Try
                             Dim FileOpener As New Process()
-                            Dim starter As New ProcessStartInfo(CType(ListBox2.SelectedItem, String))
+                            Dim starter As New ProcessStartInfo(ListBox2.SelectedItem)
                             starter.UseShellExecute = True
                             starter.WindowStyle = ProcessWindowStyle.Normal
                             FileOpener.StartInfo = starter
